@@ -146,7 +146,7 @@ Module Allgemein
                 Asc(Mid$(Wort, I, 1)) <= 122) _
                 Or (Asc(Mid$(Wort, I, 1)) >= 224 _
                 And Asc(Mid$(Wort, I, 1)) <= 255) _
-                Then Mid$(WErg, I, 1) = Chr$(Asc(Mid$(Wort, I, 1)) - 32)
+                Then Mid$(WErg, I, 1) = Chr(Asc(Mid$(Wort, I, 1)) - 32)
         Next
         Return WErg
     End Function
@@ -158,7 +158,7 @@ Module Allgemein
             ' Relies on the Latin-1 layout, where A-Z and 192..223 sit 32 below their small
             ' letters.
             If (Asc(Mid$(Wort, I, 1)) >= 65 And Asc(Mid$(Wort, I, 1)) <= 90) Or (Asc(Mid$(Wort, I, 1)) >= 192 And Asc(Mid$(Wort, I, 1)) <= 223) Then _
-            Mid$(WErg, I, 1) = Chr$(Asc(Mid$(Wort, I, 1)) + 32)
+            Mid$(WErg, I, 1) = Chr(Asc(Mid$(Wort, I, 1)) + 32)
         Next I
         Return WErg
     End Function
