@@ -26,13 +26,13 @@ Partial Public Class Hauptfenster
         If Not My.Computer.FileSystem.DirectoryExists(KontenPfad) Then My.Computer.FileSystem.CreateDirectory(KontenPfad)
         KontenPfad = My.Application.Info.DirectoryPath + "\Konten\Beispiel\" + ComboBox1.Text & NumericUpDown1.Value & ".kon"
         ' The template month file and its options file are copied only when that month's file is
-        ' missing from the example folder.
+        ' missing from the example folder; the options file is then overwritten.
         If Not My.Computer.FileSystem.FileExists(KontenPfad) Then
             Neu = My.Application.Info.DirectoryPath + "\Beispiel\Beispiel.kon"
             My.Computer.FileSystem.CopyFile(Neu, KontenPfad)
             KontenPfad = My.Application.Info.DirectoryPath + "\Konten\Beispiel\Optionen.opt"
             Neu = My.Application.Info.DirectoryPath + "\Beispiel\Optionen.opt"
-            My.Computer.FileSystem.CopyFile(Neu, KontenPfad)
+            My.Computer.FileSystem.CopyFile(Neu, KontenPfad, True)
         End If
         KontenPfad = My.Application.Info.DirectoryPath + "\Konten\" + Benutzer + "\Optionen.opt"
         ' Default options are written only when the user has no options file yet. Ini is repointed
@@ -49,15 +49,15 @@ Partial Public Class Hauptfenster
         KontenDatei = KontenPfad
         If Not My.Computer.FileSystem.FileExists(KontenPfad) Then
             'Daten vom Vormonat suchen
-            Monatsanzahl = Now.Month - 1
-            Jahr = Now.Year
+            Monatsanzahl = ComboBox1.Items.IndexOf(ComboBox1.Text)
+            Jahr = NumericUpDown1.Value
             If Monatsanzahl = 0 Then
                 Monatsanzahl = 12
                 Jahr -= 1
             End If
             Dim Vormonat As String
-            ' The previous month is derived from the current date, not from the month chosen in
-            ' ComboBox1. January rolls back to December of the previous year.
+            ' The previous month is derived from the month chosen in ComboBox1 and the year in
+            ' NumericUpDown1. January rolls back to December of the previous year.
             Vormonat = My.Application.Info.DirectoryPath + "\Konten\" + Benutzer + "\" + Kalfunk.MonatsName(Monatsanzahl, Jahr) & Jahr & ".kon"
             If My.Computer.FileSystem.FileExists(Vormonat) Then
                 'Letzten Kontostand vom Vormonat auslesen 
@@ -69,7 +69,7 @@ Partial Public Class Hauptfenster
             End If
             Ini.Pfad = KontenPfad
             Ini.WertSchreiben("Zeilen", "Max", 1)
-            Ini.WertSchreiben("Konto", "Saldovortrag", 1)
+            Ini.WertSchreiben("Konto", "Saldovortrag", SaldoVortrag)
             If SaldoVortrag = 0 Then
                 If Einstellungen(1) Then Ini.WertSchreiben("Zeile1", "Datum", Mid(Now.Date(), 1, 10)) Else Ini.WertSchreiben("Zeile1", "Datum", "30.12.1899")
             Else
@@ -116,14 +116,14 @@ Partial Public Class Hauptfenster
         DataGridView1.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         DataGridView1.Columns(5).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         StatusAnzeigen()
-        ' A freshly loaded sheet counts as unchanged, so closing does not ask to save it.
-        Geändert = False
         OptionenDialog.ListView1.Items.Clear()
         ' The list stays unsorted while OptionenLaden fills it and is sorted once at the end.
         OptionenDialog.ListView1.Sorting = SortOrder.None
         OptionenLaden()
         OptionenDialog.ListView1.Sorting = SortOrder.Ascending
         SaldenNeuBerechnen()
+        ' A freshly loaded sheet counts as unchanged, so closing does not ask to save it.
+        Geändert = False
     End Sub
 
     Sub StatusAnzeigen()
@@ -254,6 +254,7 @@ Partial Public Class Hauptfenster
     Private Sub DataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         ' Placeholders in the purpose column are expanded only for registered copies. The edited
         ' cell is taken from ZeilenNummer and SpaltenNummer, not from e.
+        Geändert = True
         If SpaltenNummer = 2 And Registriert Then
             Select Case MyDataTable(ZeilenNummer)(2).ToString
                 Case "!D" : MyDataTable(ZeilenNummer)(2) = Mid(Now.Date(), 1, 10)

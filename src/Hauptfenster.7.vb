@@ -162,6 +162,7 @@ Partial Public Class Hauptfenster
             ' Benutzer is changed only after all three moves, because the source paths above are
             ' built from the old name.
             Benutzer = NeuName
+            KontenDatei = My.Application.Info.DirectoryPath & "\Konten\" & NeuName & "\" & ComboBox1.Text & NumericUpDown1.Value & ".kon"
             StatusAnzeigen()
         End If
     End Sub

@@ -11,6 +11,15 @@ Module Programm
     Public Meldungen As New List(Of String)
     Private Antworten As New Queue(Of Func(Of Form, Boolean))
 
+    Sub New()
+        Aufräumen()
+    End Sub
+
+    ''' <summary>Entfernt die Konten, die ein Test angelegt hat.</summary>
+    Sub Aufräumen()
+        If Directory.Exists(Path.Combine(Ordner, "Konten")) Then Directory.Delete(Path.Combine(Ordner, "Konten"), True)
+    End Sub
+
     Function Kontendatei(Benutzer As String, Optional Endung As String = ".kon") As String
         Return Path.Combine(Ordner, "Konten", Benutzer, Monat & Endung)
     End Function
@@ -68,34 +77,35 @@ Module Programm
     End Sub
 
     ''' <summary>
-    ''' Leert den Programmordner (Konten, KontoManager.ini), öffnet das Hauptfenster und führt Test
-    ''' aus. Ohne Ini-Angabe steht die Restzeit der Registrierung auf 600 Sekunden.
+    ''' Schreibt KontoManager.ini, öffnet das Hauptfenster, führt Test aus und entfernt danach die
+    ''' Konten. Ohne Ini-Angabe steht die Restzeit der Registrierung auf 600 Sekunden.
     ''' </summary>
     Sub Starten(Test As Action(Of Hauptfenster), Optional Ini As String = "[Einstellungen]" & vbLf & "Restzeit=600")
-        Dim Fehler As Exception = Nothing
+        Dim Fehler As Exception = New Exception("Der Test lief nicht zu Ende.")
         Antworten.Clear()
         Meldungen.Clear()
-        If Directory.Exists(Path.Combine(Ordner, "Konten")) Then Directory.Delete(Path.Combine(Ordner, "Konten"), True)
         File.WriteAllText(Path.Combine(Ordner, "KontoManager.ini"), Ini)
         Dim Faden As New Threading.Thread(
             Sub()
-                Dim Uhr As New Timer With {.Interval = 50}
-                AddHandler Uhr.Tick, Sub()
+                Dim Uhr As Timer = Nothing
+                Try
+                    Uhr = New Timer With {.Interval = 50}
+                    AddHandler Uhr.Tick, Sub()
                                          If Antworten.Count = 0 Then Exit Sub
                                          For Each Offen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).Reverse().ToList()
                                              If Antworten.Peek()(Offen) Then Antworten.Dequeue() : Exit For
                                          Next
                                      End Sub
-                Uhr.Start()
-                Try
+                    Uhr.Start()
                     Dim Fenster As Hauptfenster = Global.KontoManager.My.MyProject.Forms.Hauptfenster
                     Fenster.Show()
                     Application.DoEvents()
                     Test(Fenster)
+                    Fehler = Nothing
                 Catch ex As Exception
                     Fehler = ex
                 Finally
-                    Uhr.Stop()
+                    If Uhr IsNot Nothing Then Uhr.Stop()
                     For Each Offen As Form In Application.OpenForms.Cast(Of Form).ToList()
                         Offen.Dispose()
                     Next
@@ -104,6 +114,7 @@ Module Programm
         Faden.SetApartmentState(Threading.ApartmentState.STA)
         Faden.Start()
         Faden.Join()
+        Aufräumen()
         If Fehler IsNot Nothing Then Throw New Exception(Fehler.Message, Fehler)
         Assert.True(Antworten.Count = 0, Antworten.Count & " erwartete Dialoge sind nicht erschienen.")
     End Sub
