@@ -51,6 +51,12 @@ Partial Public Class Hauptfenster
             ' value is read once, so all passes in this call use the same direction.
             E_Option = SortierenDialog.RadioButton12.Checked
 
+            ' The chosen column is sorted twice: the closing pass runs only after the first
+            ' round, and the second round sorts the chosen column again. The bubble sort is
+            ' stable, so the chosen column decides the order and the closing pass orders only the
+            ' rows that tie on it.
+            For Durchgang As Integer = 1 To 2
+
             ' Entry-number sort on column 0. The choice blocks are separate Ifs, so each checked
             ' button among 1 to 6 runs its own sort, in the order they appear here.
             If SortierenDialog.RadioButton1.Checked = True Then
@@ -1090,13 +1096,11 @@ Partial Public Class Hauptfenster
                 Next
             End If
 
-            ' This pass runs after whichever column sort was chosen, and as a full adjacent-swap
-            ' sort it decides the final order on its own. Pairs are swapped only when they are
-            ' strictly out of order, so the sort is stable. The column sorted last becomes the
-            ' main key, and the earlier sort survives only among rows that tie on this key. With
-            ' the date button set, the date sort above is followed by this entry-number sort. The
-            ' rows therefore end up in entry-number order, and dates only order rows with equal
-            ' numbers. The direction again follows E_Option.
+            ' This pass runs after the first round of the chosen column sort. Pairs are swapped
+            ' only when they are strictly out of order, so the sort is stable. With the date
+            ' button set, this is an entry-number sort, so the numbers order rows with equal
+            ' dates. The direction again follows E_Option.
+            If Durchgang = 1 Then
             If SortierenDialog.RadioButton2.Checked = True Then
                 For Bubble_1 = 1 To DataGridView1.RowCount
                     For Bubble_2 = 1 To DataGridView1.RowCount - 1
@@ -1274,11 +1278,10 @@ Partial Public Class Hauptfenster
             Else
 
                 ' This pass is reached for every choice other than the date button, including
-                ' entry number and no choice at all. A date sort then follows the chosen column
-                ' sort, so date becomes the main key. Example, ascending by debit and then this
-                ' pass: rows (1 March, 50), (28 February, 10), (1 March, 20) end as (28 February,
-                ' 10), (1 March, 20), (1 March, 50). The debit order only survives among rows with
-                ' the same date.
+                ' entry number and no choice at all. The dates then order the rows that tie on
+                ' the chosen column. Example, ascending by debit: rows (1 March, 50), (28
+                ' February, 50), (1 March, 20) end as (1 March, 20), (28 February, 50), (1 March,
+                ' 50).
                 For Bubble_1 = 1 To DataGridView1.RowCount
                     For Bubble_2 = 1 To DataGridView1.RowCount - 1
                         Datum1 = MyDataTable(Bubble_2 - 1).Item(1).ToString
@@ -1451,6 +1454,8 @@ Partial Public Class Hauptfenster
                     Next
                 Next
             End If
+            End If
+            Next
 
         End If
     End Sub

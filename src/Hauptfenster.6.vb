@@ -170,15 +170,12 @@ Partial Public Class Hauptfenster
 
     Private Sub ZeileLöschenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZeileLöschenToolStripMenuItem.Click
 
-        Dim Inhalt As String
         Dim InhaltNummer As Integer
-        Dim Zeile, MSGBX As Integer
+        Dim MSGBX As Integer
 
-        ' The row index is read as the number after the first "=" in the row's text. Val stops at
-        ' the first non-digit.
-        Inhalt = DataGridView1.CurrentRow.ToString
-        Zeile = InStr(Inhalt, "=")
-        InhaltNummer = Val(Mid(Inhalt, Zeile + 1, 10))
+        ' The index of the current row. Its text, which the number used to be read from, reads
+        ' differently under Mono.
+        InhaltNummer = DataGridView1.CurrentRow.Index
 
         ' The index is zero-based, so the user is shown index + 1.
         MSGBX = MsgBox("Möchten Sie Zeile " & InhaltNummer + 1 & " wirklich löschen?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo)
@@ -194,14 +191,10 @@ Partial Public Class Hauptfenster
         ' CurrentRow is read below, so an empty grid ends the method here.
         If DataGridView1.RowCount = 0 Then Exit Sub
 
-        Dim Inhalt As String
         Dim InhaltNummer As Integer
-        Dim Zeile As Integer
         Dim Laufende_Nummer As Integer
 
-        Inhalt = DataGridView1.CurrentRow.ToString
-        Zeile = InStr(Inhalt, "=")
-        InhaltNummer = Val(Mid(Inhalt, Zeile + 1, 10))
+        InhaltNummer = DataGridView1.CurrentRow.Index
 
         ' The new row takes the number of the row above it plus one, or 1 at the top. It is
         ' inserted at the current row's index, which pushes the current row down.
