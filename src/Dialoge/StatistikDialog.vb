@@ -66,7 +66,6 @@ Public Class StatistikDialog
         Me.RadioButton6.Location = New Point(12, 174)
         Me.RadioButton6.Size = New Size(200, 24)
         Me.RadioButton6.Text = "Erweiterte Statistik ..."
-        Me.OK_Button.DialogResult = DialogResult.OK
         Me.OK_Button.Location = New Point(154, 208)
         Me.OK_Button.Text = "OK"
         Me.Cancel_Button.DialogResult = DialogResult.Cancel
@@ -92,7 +91,8 @@ Public Class StatistikDialog
     ''' Dialog offen.
     ''' </summary>
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
-        If RadioButton6.Checked AndAlso ErweiterteStatistikDialog.ShowDialog() <> DialogResult.OK Then Me.DialogResult = DialogResult.None
+        If RadioButton6.Checked AndAlso ErweiterteStatistikDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Me.DialogResult = DialogResult.OK
     End Sub
 
 End Class

@@ -9,7 +9,7 @@ Module Programm
     Public ReadOnly Ordner As String = Path.GetDirectoryName(GetType(Hauptfenster).Assembly.Location)
     Public ReadOnly Monat As String = Kalfunk.MonatsName(Now.Month, Now.Year) & Now.Year
     Public Meldungen As New List(Of String)
-    Private Antworten As New Queue(Of Func(Of Form, Boolean))
+    Private Antworten As New Queue(Of Tuple(Of Func(Of Form, Boolean), Action(Of Form)))
 
     Sub New()
         Aufräumen()
@@ -25,65 +25,64 @@ Module Programm
     End Function
 
     ''' <summary>
-    ''' Legt ein Monatsblatt an: je Buchung "Datum|Zweck|Ausgaben|Einnahmen".
+    ''' Legt ein Monatsblatt an: je Buchung "Datum|Zweck|Ausgaben|Einnahmen", davor wahlweise "Nummer|".
     ''' </summary>
     Sub BlattAnlegen(Benutzer As String, Vortrag As String, ParamArray Buchungen() As String)
         Dim Zeilen As New List(Of String) From {"[Zeilen]", "Max=" & Buchungen.Length, "[Konto]", "Saldovortrag=" & Vortrag}
         For i As Integer = 1 To Buchungen.Length
-            Dim Teil() As String = Buchungen(i - 1).Split("|"c)
-            Zeilen.AddRange({"[Zeile" & i & "]", "Nummer=" & i, "Datum=" & Teil(0), "Zweck=" & Teil(1), "Ausgaben=" & Teil(2), "Einnahmen=" & Teil(3)})
+            Dim Teil As New List(Of String)(Buchungen(i - 1).Split("|"c))
+            If Teil.Count = 4 Then Teil.Insert(0, CStr(i))
+            Zeilen.AddRange({"[Zeile" & i & "]", "Nummer=" & Teil(0), "Datum=" & Teil(1), "Zweck=" & Teil(2), "Ausgaben=" & Teil(3), "Einnahmen=" & Teil(4)})
         Next
         Directory.CreateDirectory(Path.Combine(Ordner, "Konten", Benutzer))
         File.WriteAllLines(Kontendatei(Benutzer), Zeilen)
     End Sub
 
-    ''' <summary>Beantwortet den nächsten Dialog vom Typ T: Aktion, dann Ergebnis.</summary>
+    Private Sub Antwort(Passt As Func(Of Form, Boolean), Aktion As Action(Of Form))
+        Antworten.Enqueue(Tuple.Create(Passt, Aktion))
+    End Sub
+
+    ''' <summary>
+    ''' Beantwortet den nächsten Dialog vom Typ T: Aktion, dann Ergebnis; OK über die OK-Taste.
+    ''' </summary>
     Sub Dialog(Of T As Form)(Aktion As Action(Of T), Optional Ergebnis As DialogResult = DialogResult.OK)
-        Antworten.Enqueue(Function(f)
-                              If Not TypeOf f Is T Then Return False
-                              Aktion(CType(f, T))
-                              f.DialogResult = Ergebnis
-                              Return True
-                          End Function)
+        Antwort(Function(f) TypeOf f Is T,
+                Sub(f)
+                    Aktion(CType(f, T))
+                    If Ergebnis = DialogResult.OK AndAlso f.AcceptButton IsNot Nothing Then CType(f.AcceptButton, Button).PerformClick() Else f.DialogResult = Ergebnis
+                End Sub)
     End Sub
 
     ''' <summary>Beantwortet die nächste MsgBox und merkt sich ihren Text in Meldungen.</summary>
     Sub Meldung(Optional Ergebnis As DialogResult = DialogResult.OK)
-        Antworten.Enqueue(Function(f)
-                              If f.GetType().Name <> "MessageBoxForm" Then Return False
-                              Meldungen.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                              f.DialogResult = Ergebnis
-                              Return True
-                          End Function)
+        Antwort(Function(f) f.GetType().Name = "MessageBoxForm",
+                Sub(f)
+                    Meldungen.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                    f.DialogResult = Ergebnis
+                End Sub)
     End Sub
 
     ''' <summary>Beantwortet die nächste InputBox mit Text (OK).</summary>
     Sub Eingabe(Text As String)
-        Antworten.Enqueue(Function(f)
-                              If f.GetType() IsNot GetType(Form) Then Return False
-                              f.Controls.OfType(Of TextBox).First().Text = Text
-                              f.DialogResult = DialogResult.OK
-                              Return True
-                          End Function)
+        Antwort(Function(f) f.GetType() Is GetType(Form),
+                Sub(f)
+                    f.Controls.OfType(Of TextBox).First().Text = Text
+                    f.DialogResult = DialogResult.OK
+                End Sub)
     End Sub
 
-    ''' <summary>Beantwortet den nächsten Dialog vom Typ T, sobald Fertig True liefert.</summary>
-    Sub Warten(Of T As Form)(Fertig As Func(Of Boolean), Optional Ergebnis As DialogResult = DialogResult.OK)
-        Antworten.Enqueue(Function(f)
-                              If Not TypeOf f Is T OrElse Not Fertig() Then Return False
-                              f.DialogResult = Ergebnis
-                              Return True
-                          End Function)
+    ''' <summary>Schließt den nächsten Dialog vom Typ T, sobald Fertig True liefert.</summary>
+    Sub Warten(Of T As Form)(Fertig As Func(Of Boolean))
+        Antwort(Function(f) TypeOf f Is T AndAlso Fertig(), Sub(f) f.DialogResult = DialogResult.OK)
     End Sub
 
     ''' <summary>
     ''' Schreibt KontoManager.ini, öffnet das Hauptfenster, führt Test aus und entfernt danach die
     ''' Konten. Ohne Ini-Angabe steht die Restzeit der Registrierung auf 600 Sekunden.
+    ''' Antworten auf Dialoge beim Öffnen werden vor dem Aufruf bestellt.
     ''' </summary>
     Sub Starten(Test As Action(Of Hauptfenster), Optional Ini As String = "[Einstellungen]" & vbLf & "Restzeit=600")
         Dim Fehler As Exception = New Exception("Der Test lief nicht zu Ende.")
-        Antworten.Clear()
-        Meldungen.Clear()
         File.WriteAllText(Path.Combine(Ordner, "KontoManager.ini"), Ini)
         Dim Faden As New Threading.Thread(
             Sub()
@@ -92,9 +91,13 @@ Module Programm
                     Uhr = New Timer With {.Interval = 50}
                     AddHandler Uhr.Tick, Sub()
                                          If Antworten.Count = 0 Then Exit Sub
-                                         For Each Offen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).Reverse().ToList()
-                                             If Antworten.Peek()(Offen) Then Antworten.Dequeue() : Exit For
-                                         Next
+                                         Dim Offen As Form = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).LastOrDefault(Antworten.Peek().Item1)
+                                         ' Die Aktion kann einen weiteren Dialog öffnen; sie läuft darum außerhalb
+                                         ' des Timers, der unter Mono während seines Tick nicht erneut tickt.
+                                         If Offen IsNot Nothing Then
+                                             Dim Aktion As Action(Of Form) = Antworten.Dequeue().Item2
+                                             Offen.BeginInvoke(Sub() Aktion(Offen))
+                                         End If
                                      End Sub
                     Uhr.Start()
                     Dim Fenster As Hauptfenster = Global.KontoManager.My.MyProject.Forms.Hauptfenster
@@ -106,17 +109,21 @@ Module Programm
                     Fehler = ex
                 Finally
                     If Uhr IsNot Nothing Then Uhr.Stop()
-                    For Each Offen As Form In Application.OpenForms.Cast(Of Form).ToList()
-                        Offen.Dispose()
+                    For Each Übrig As Form In Application.OpenForms.Cast(Of Form).ToList()
+                        Übrig.Dispose()
                     Next
                 End Try
             End Sub)
         Faden.SetApartmentState(Threading.ApartmentState.STA)
+        Faden.IsBackground = True
         Faden.Start()
-        Faden.Join()
+        If Not Faden.Join(TimeSpan.FromSeconds(60)) Then Fehler = New TimeoutException("Ein Dialog blieb offen: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name)))
         Aufräumen()
+        Dim Unbeantwortet As Integer = Antworten.Count
+        Antworten.Clear()
+        Meldungen.Clear()
         If Fehler IsNot Nothing Then Throw New Exception(Fehler.Message, Fehler)
-        Assert.True(Antworten.Count = 0, Antworten.Count & " erwartete Dialoge sind nicht erschienen.")
+        Assert.True(Unbeantwortet = 0, Unbeantwortet & " erwartete Dialoge sind nicht erschienen.")
     End Sub
 
 End Module
