@@ -134,7 +134,7 @@ Partial Public Class Hauptfenster
         ToolStripStatusLabel4.Text = DateiKürzel(KontenDatei)
     End Sub
 
-    Private Sub HilfeToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HilfeToolStripMenuItem.Click
+    Private Sub HilfeToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HilfeToolStripMenuItem.Click, HilfeAnzeigenToolStripMenuItem.Click
         HilfeDialog.ShowDialog()
     End Sub
 
