@@ -453,9 +453,6 @@ Partial Public Class Hauptfenster
                 ' Der Einfachheit halber Querformat aus.
                 PrintDocument1.DefaultPageSettings.Landscape = False
                 PrintDocument1.DocumentName = "Kontoauszug"
-                ' Start row and page count are reset, so each preview begins at the first row.
-                Anfang = 1
-                Seiten = 1
 
                 ' Das PrintDocument muss gesetzt werden.
                 DruckenDialog1.Document = PrintDocument1
@@ -463,6 +460,13 @@ Partial Public Class Hauptfenster
             End Using
         End If
 
+    End Sub
+
+    Private Sub PrintDocument1_BeginPrint(sender As Object, e As PrintEventArgs) Handles PrintDocument1.BeginPrint
+        ' Start row and page count are reset, so each print job, the preview's and a print from
+        ' it included, begins at the first row.
+        Anfang = 1
+        Seiten = 1
     End Sub
 
 End Class
