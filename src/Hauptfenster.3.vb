@@ -534,8 +534,9 @@ Partial Public Class Hauptfenster
             ' simply returns the rest.
             If Mid(begriff, 1, 1) = "*" Then such_ius = 2 : SuchBegriff = Mid(begriff, 2, Len(begriff)) '-"*"-Zeichen am Anfang
             ' Checked last, so a term with "*" at both ends ends up in mode 3 even though the two
-            ' lines above already set modes 1 and 2. A lone "*" counts as both ends.
-            If Mid(begriff, Len(begriff), 1) = "*" And Mid(begriff, 1, 1) = "*" Then such_ius = 3 : SuchBegriff = Mid(begriff, 2, Len(begriff) - 1) '-*Zeichen vorn und am Ende
+            ' lines above already set modes 1 and 2. A lone "*" counts as both ends and leaves an
+            ' empty term; Math.Max keeps the length from going negative.
+            If Mid(begriff, Len(begriff), 1) = "*" And Mid(begriff, 1, 1) = "*" Then such_ius = 3 : SuchBegriff = Mid(begriff, 2, Math.Max(Len(begriff) - 2, 0)) '-*Zeichen vorn und am Ende
             ' Resumes at Anfang like the other options.
             For i = Anfang To DataGridView1.RowCount
                 ' Only column 3 is searched.

@@ -32,6 +32,46 @@ Public Class DruckenTests
     End Function
 
     <Fact>
+    Public Sub Druckfilter_nach_Datum_Schlagwort_Beträgen_und_Markierung()
+        BlattAnlegen("Neu", "0", "01.12.2026|Zeile1 Miete|500,00 €|", "05.12.2026|Zeile2 Gehalt||900,00 €", "09.12.2026|Zeile3 Miete Garage|50,00 €|")
+        Starten(Sub(Fenster)
+                    Dim Filter As New List(Of Action(Of DruckenDialog)) From {
+                        Sub(d)
+                            d.RadioButton2.Checked = True
+                            d.DateTimePicker1.Value = #12/5/2026#
+                            d.DateTimePicker2.Value = #12/9/2026#
+                        End Sub,
+                        Sub(d)
+                            d.RadioButton3.Checked = True
+                            d.TextBox1.Text = "Zeile1 Miete"
+                        End Sub,
+                        Sub(d) d.TextBox1.Text = "*Garage",
+                        Sub(d) d.TextBox1.Text = "Zeile1*",
+                        Sub(d) d.TextBox1.Text = "*Miete*",
+                        Sub(d)
+                            d.RadioButton4.Checked = True
+                            d.NumericUpDown3.Value = 100
+                            d.NumericUpDown4.Value = 0
+                        End Sub,
+                        Sub(d)
+                            d.RadioButton5.Checked = True
+                            d.NumericUpDown6.Value = 1
+                            d.NumericUpDown5.Value = 1000
+                        End Sub,
+                        Sub(d)
+                            d.RadioButton6.Checked = True
+                            d.NumericUpDown8.Value = -600
+                            d.NumericUpDown7.Value = 0
+                        End Sub,
+                        Sub(d) d.RadioButton7.Checked = True}
+                    Fenster.DataGridView1.ClearSelection()
+                    Fenster.DataGridView1.Rows(1).Selected = True
+                    Assert.Equal({"1:Zeile2 Gehalt 1:Zeile3 Miete Garage", "1:Zeile1 Miete", "1:Zeile3 Miete Garage", "1:Zeile1 Miete", "1:Zeile1 Miete 1:Zeile3 Miete Garage",
+                                  "1:Zeile1 Miete", "1:Zeile2 Gehalt", "1:Zeile1 Miete", "1:Zeile2 Gehalt"}, Filter.Select(Function(f) Drucken(Fenster, f)))
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Drucken_zeigt_die_gefilterten_Buchungen_in_der_Vorschau()
         BlattAnlegen("Neu", "0", Enumerable.Range(1, 95).Select(Function(i) Format(i, "00") & ".12.2026|Zeile" & Format(i, "00") & "|" & i & ",00 €|").ToArray())
         Starten(Sub(Fenster)
