@@ -146,6 +146,7 @@ Partial Public Class Hauptfenster
             NeuName = UnzulässigeZeichenentfernen(NeuName, False)
             Dim Datei As String = My.Application.Info.DirectoryPath & "\Konten\" & Benutzer & "\" & ComboBox1.Text & NumericUpDown1.Value & ".kon"
             Dim NeuerPfad As String = My.Application.Info.DirectoryPath & "\Konten\" & NeuName & "\" & ComboBox1.Text & NumericUpDown1.Value & ".kon"
+            KontenDatei = NeuerPfad
             If My.Computer.FileSystem.FileExists(Datei) Then
                 My.Computer.FileSystem.MoveFile(Datei, NeuerPfad)
             End If
@@ -162,7 +163,6 @@ Partial Public Class Hauptfenster
             ' Benutzer is changed only after all three moves, because the source paths above are
             ' built from the old name.
             Benutzer = NeuName
-            KontenDatei = My.Application.Info.DirectoryPath & "\Konten\" & NeuName & "\" & ComboBox1.Text & NumericUpDown1.Value & ".kon"
             StatusAnzeigen()
         End If
     End Sub

@@ -101,7 +101,7 @@ Public Class GrafikDialog
     ''' </summary>
     Function Werte() As List(Of Single)
         Dim Liste As New List(Of Single)
-        Dim Zeitraum As Byte = Array.IndexOf(New RadioButton() {RadioButton1, RadioButton2, RadioButton3, RadioButton4, RadioButton5, RadioButton6}, GroupBox1.Controls.OfType(Of RadioButton).First(Function(Knopf) Knopf.Checked))
+        Dim Zeitraum As Byte = Array.FindIndex({RadioButton1, RadioButton2, RadioButton3, RadioButton4, RadioButton5, RadioButton6}, Function(Knopf) Knopf.Checked)
         For Buchung As Integer = 0 To Hauptfenster.DataGridView1.RowCount - 1
             Dim Wert As Single = Hauptfenster.GetKontodaten(Buchung, Zeitraum, DateTimePicker1.Value, RadioButton7.Checked)
             If Wert <> 3.14159265358979F Then Liste.Add(Wert)

@@ -189,8 +189,8 @@ Public Class BearbeitenTests
                     Gitter.EditingControl.Text = "Miete"
                     Gitter.EndEdit()
                     Assert.Equal("Miete|750,00 €", Zelle(Fenster, 2, 3) & "|" & Zelle(Fenster, 3, 3))
-                    Assert.Equal("750,00 €", New IniDatei With {.Pfad = Kontendatei("Neu")}.WertLesen("Zeile4", "Ausgaben", "", 1024))
-                    Assert.Equal("-240", New IniDatei With {.Pfad = Kontendatei("Neu")}.WertLesen("Konto", "Stand", "", 1024))
+                    Assert.Equal("750,00 €", Wert(Kontendatei("Neu"), "Zeile4", "Ausgaben"))
+                    Assert.Equal("-240", Wert(Kontendatei("Neu"), "Konto", "Stand"))
                 End Sub, "[Einstellungen]" & vbLf & "Restzeit=600" & vbLf & "E4=True" & vbLf & "E5=True" & vbLf & "E6=True")
     End Sub
 

@@ -1,10 +1,5 @@
 Public Class DateiTests
 
-    Private Shared Function Wert(Datei As String, Sektion As String, Schlüssel As String) As String
-        Dim Ini As New IniDatei With {.Pfad = Datei}
-        Return Ini.WertLesen(Sektion, Schlüssel, "", 1024)
-    End Function
-
     <Fact>
     Public Sub Monatswechsel_übernimmt_den_Stand_des_Vormonats()
         Starten(Sub(Fenster)
@@ -100,7 +95,7 @@ Public Class DateiTests
                     Fenster.BeendenToolStripMenuItem.PerformClick()
                     Assert.True(Fenster.IsDisposed)
                     Assert.Empty(Meldungen)
-                    Assert.Equal("Neu", New IniDatei With {.Pfad = Path.Combine(Ordner, "KontoManager.ini")}.WertLesen("Einstellungen", "LetzteDatei", "", 1024))
+                    Assert.Equal("Neu", Wert("KontoManager.ini", "Einstellungen", "LetzteDatei"))
                 End Sub)
         Starten(Sub(Fenster)
                     Eingabe("75")

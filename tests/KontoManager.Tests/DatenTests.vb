@@ -113,8 +113,9 @@ Public Class DatenTests
                     Fenster.SortierenToolStripMenuItem.PerformClick()
                     Assert.Equal("Cafe|Miete|Apotheke|Gehalt", Spalte(Fenster, 2))
                     For Nr As Integer = 0 To 5
+                        Dim Kopf As String = Fenster.DataGridView1.Columns(Nr).HeaderText
                         Dialog(Of SortierenDialog)(Sub(d)
-                                                       d.GroupBox1.Controls.OfType(Of RadioButton).First(Function(r) r.Text = Fenster.DataGridView1.Columns(Nr).HeaderText).Checked = True
+                                                       d.GroupBox1.Controls.OfType(Of RadioButton).First(Function(r) r.Text = Kopf).Checked = True
                                                        d.RadioButton13.Checked = True
                                                    End Sub)
                         Fenster.ToolStripButton3.PerformClick()

@@ -1,9 +1,5 @@
 Public Class OptionenTests
 
-    Private Shared Function Wert(Datei As String, Sektion As String, Schlüssel As String) As String
-        Return New IniDatei With {.Pfad = Path.Combine(Ordner, Datei)}.WertLesen(Sektion, Schlüssel, "", 1024)
-    End Function
-
     <Fact>
     Public Sub Optionen_werden_gespeichert_und_wieder_geladen()
         Dim Liste As String = ""

@@ -20,6 +20,11 @@ Module Programm
         If Directory.Exists(Path.Combine(Ordner, "Konten")) Then Directory.Delete(Path.Combine(Ordner, "Konten"), True)
     End Sub
 
+    ''' <summary>Ein Wert aus einer INI-Datei, gelesen mit der IniDatei des Programms.</summary>
+    Function Wert(Datei As String, Sektion As String, Schlüssel As String) As String
+        Return New IniDatei With {.Pfad = Path.Combine(Ordner, Datei)}.WertLesen(Sektion, Schlüssel, "", 1024)
+    End Function
+
     Function Kontendatei(Benutzer As String, Optional Endung As String = ".kon") As String
         Return Path.Combine(Ordner, "Konten", Benutzer, Monat & Endung)
     End Function
