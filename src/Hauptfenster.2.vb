@@ -70,11 +70,12 @@ Partial Public Class Hauptfenster
             Ini.Pfad = KontenPfad
             Ini.WertSchreiben("Zeilen", "Max", 1)
             Ini.WertSchreiben("Konto", "Saldovortrag", SaldoVortrag)
+            Ini.WertSchreiben("Konto", "Stand", SaldoVortrag)
             If SaldoVortrag = 0 Then
                 If Einstellungen(1) Then Ini.WertSchreiben("Zeile1", "Datum", Mid(Now.Date(), 1, 10)) Else Ini.WertSchreiben("Zeile1", "Datum", "30.12.1899")
             Else
-                ' Keeps month and year from the current date and replaces the day with "01".
-                Ini.WertSchreiben("Zeile1", "Datum", "01" + Mid(Now.Date(), 3, 8))
+                ' The first of the chosen month and year.
+                Ini.WertSchreiben("Zeile1", "Datum", "01." & Format(ComboBox1.Items.IndexOf(ComboBox1.Text) + 1, "00") & "." & NumericUpDown1.Value)
             End If
         End If
         MyDataTable.Clear()
@@ -134,7 +135,7 @@ Partial Public Class Hauptfenster
         ToolStripStatusLabel4.Text = DateiKürzel(KontenDatei)
     End Sub
 
-    Private Sub HilfeToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HilfeToolStripMenuItem.Click, HilfeAnzeigenToolStripMenuItem.Click
+    Private Sub HilfeToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HilfeAnzeigenToolStripMenuItem.Click
         HilfeDialog.ShowDialog()
     End Sub
 
@@ -238,7 +239,8 @@ Partial Public Class Hauptfenster
         End If
         Dr = MyDataTable.NewRow()
         Dr(0) = Merker
-        If Einstellungen(1) Then
+        ' An empty grid has no last row to take the date from.
+        If Einstellungen(1) Or DataGridView1.RowCount = 0 Then
             Dr(1) = Mid(Now.Date(), 1, 10)
         Else
             Dr(1) = MyDataTable(DataGridView1.RowCount - 1)(1)
@@ -454,6 +456,9 @@ Partial Public Class Hauptfenster
                 PrintDocument1.DefaultPageSettings.Landscape = False
                 PrintDocument1.DocumentName = "Kontoauszug"
 
+                ' Mono's preview collects the pages only when the document has no preview controller
+                ' yet, so the one left by an earlier preview is removed.
+                PrintDocument1.PrintController = Nothing
                 ' Das PrintDocument muss gesetzt werden.
                 DruckenDialog1.Document = PrintDocument1
                 DruckenDialog1.ShowDialog()

@@ -30,6 +30,7 @@ Partial Public Class Hauptfenster
         ' left over from an earlier showing irrelevant. In dialog mode only OK proceeds, and
         ' Cancel or closing the window leaves the rows untouched.
         If SortierenDialog.DialogResult = DialogResult.OK Or Autosortieren = True Then
+            Geändert = True
 
 
             ' Scratch values for one pair. Suffix 1 always belongs to the earlier row (Bubble_2 -
@@ -50,6 +51,12 @@ Partial Public Class Hauptfenster
             ' than the earlier row's. False reverses the comparison and sorts descending. The
             ' value is read once, so all passes in this call use the same direction.
             E_Option = SortierenDialog.RadioButton12.Checked
+
+            ' A date that does not read as one becomes "30.12.1899", as SaldenNeuBerechnen
+            ' writes it, before the sort converts the dates.
+            For Each Reihe As DataRow In MyDataTable.Rows
+                Reihe(1) = DatumPrüfung(Reihe(1).ToString)
+            Next
 
             ' The chosen column is sorted twice: the closing pass runs only after the first
             ' round, and the second round sorts the chosen column again. The bubble sort is
@@ -89,8 +96,7 @@ Partial Public Class Hauptfenster
                                 MyDataTable(Bubble_2).Item(0) = Zeile1
 
                                 ' The cell text is converted to Date on assignment, using the
-                                ' current culture. Text that does not convert throws an
-                                ' InvalidCastException here, and the exception leaves this method.
+                                ' current culture. The dates were cleaned above, so each converts.
                                 Datum1 = MyDataTable(Bubble_2 - 1).Item(1).ToString
                                 Datum2 = MyDataTable(Bubble_2).Item(1).ToString
                                 ' Mid keeps the first ten characters of the date's text form. For
@@ -275,9 +281,8 @@ Partial Public Class Hauptfenster
             End If
 
 
-            ' Date sort on column 1. Both dates are converted before the comparison, so every
-            ' row's date cell must convert, even in pairs that end up unswapped. One cell that
-            ' does not convert stops the method with an InvalidCastException.
+            ' Date sort on column 1. Both dates are converted before the comparison; the dates
+            ' were cleaned above, so every row's date cell converts.
             If SortierenDialog.RadioButton2.Checked = True Then
                 For Bubble_1 = 1 To DataGridView1.RowCount
                     For Bubble_2 = 1 To DataGridView1.RowCount - 1

@@ -127,6 +127,7 @@ Partial Public Class Hauptfenster
                 Laufende_Nummer += 1
                 If Laufende_Nummer > 65535 Then Laufende_Nummer = 65535
             Next ZzZ
+            Geändert = True
 
         End If
 
@@ -227,7 +228,15 @@ Partial Public Class Hauptfenster
     Sub OptionenAnzeigen()
 
         OptionenDialog.ShowDialog()
-        If OptionenDialog.DialogResult = Windows.Forms.DialogResult.OK Then OptionenSpeichern()
+        If OptionenDialog.DialogResult = Windows.Forms.DialogResult.OK Then
+            OptionenSpeichern()
+        Else
+            ' Abbrechen drops what was added or removed: the list is loaded again from the file.
+            OptionenDialog.ListView1.Items.Clear()
+            OptionenDialog.ListView1.Sorting = SortOrder.None
+            OptionenLaden()
+            OptionenDialog.ListView1.Sorting = SortOrder.Ascending
+        End If
 
     End Sub
 

@@ -71,7 +71,7 @@ Partial Public Class Hauptfenster
                 Datei = UnzulässigeZeichenentfernen(Datei, True)
                 ' Compares the last four characters, case-sensitively. "kopie.KON" therefore
                 ' becomes "kopie.KON.kon".
-                If Mid(Datei, Len(Datei) - 3, 4) <> ".kon" Then
+                If Strings.Right(Datei, 4) <> ".kon" Then
                     Datei &= ".kon"
                 End If
                 Ini.Pfad = Datei
@@ -101,7 +101,7 @@ Partial Public Class Hauptfenster
                 Datei = UnzulässigeZeichenentfernen(Datei, True)
                 ' Same check as for the copy, with the last four characters compared against
                 ' ".xml".
-                Dim DateiKomplett As String = Mid(Datei, Len(Datei) - 3, 4)
+                Dim DateiKomplett As String = Strings.Right(Datei, 4)
                 If DateiKomplett <> ".xml" Then
                     Datei &= ".xml"
                 End If

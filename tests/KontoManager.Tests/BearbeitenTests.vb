@@ -27,6 +27,11 @@ Public Class BearbeitenTests
                     Assert.Equal("5", Zelle(Fenster, 0, 4))
                     Assert.Equal(Format(Now, "dd.MM.yyyy"), Zelle(Fenster, 1, 4))
                 End Sub, "[Einstellungen]" & vbLf & "Restzeit=600" & vbLf & "E1=True" & vbLf & "E8=True")
+        BlattAnlegen("Neu", "0")
+        Starten(Sub(Fenster)
+                    Fenster.ErweiternToolStripMenuItem.PerformClick()
+                    Assert.Equal(Format(Now, "dd.MM.yyyy"), Zelle(Fenster, 1, 0))
+                End Sub)
     End Sub
 
     <Fact>
@@ -191,6 +196,11 @@ Public Class BearbeitenTests
                     Assert.Equal("Miete|750,00 €", Zelle(Fenster, 2, 3) & "|" & Zelle(Fenster, 3, 3))
                     Assert.Equal("750,00 €", Wert(Kontendatei("Neu"), "Zeile4", "Ausgaben"))
                     Assert.Equal("-240", Wert(Kontendatei("Neu"), "Konto", "Stand"))
+                    Gitter.CurrentCell = Gitter(1, 3)
+                    Gitter.BeginEdit(True)
+                    Gitter.EditingControl.Text = "abc"
+                    Gitter.EndEdit()
+                    Assert.Equal("750,00 €", Zelle(Fenster, 3, 0))
                 End Sub, "[Einstellungen]" & vbLf & "Restzeit=600" & vbLf & "E4=True" & vbLf & "E5=True" & vbLf & "E6=True")
     End Sub
 

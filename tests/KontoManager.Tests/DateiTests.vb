@@ -9,6 +9,8 @@ Public Class DateiTests
                     Assert.Equal("Neu\Juni" & Now.Year & ".kon", Fenster.ToolStripStatusLabel4.Text)
                     Assert.Equal("Stand: 123,45 €", Fenster.ToolStripStatusLabel3.Text)
                     Assert.Equal("123,45", Wert(Path.Combine(Ordner, "Konten", "Neu", "Juni" & Now.Year & ".kon"), "Konto", "Saldovortrag"))
+                    Assert.Equal("123,45", Wert(Path.Combine(Ordner, "Konten", "Neu", "Juni" & Now.Year & ".kon"), "Konto", "Stand"))
+                    Assert.Equal("01.06." & Now.Year, Fenster.DataGridView1(1, 0).Value.ToString)
                     Fenster.NumericUpDown1.Value = Now.Year - 1
                     Assert.Equal("Neu\Juni" & (Now.Year - 1) & ".kon", Fenster.ToolStripStatusLabel4.Text)
                     Assert.Equal("Stand: 0,00 €", Fenster.ToolStripStatusLabel3.Text)
@@ -59,6 +61,13 @@ Public Class DateiTests
                     Eingabe(Path.Combine(Ordner, "Tabelle"))
                     Fenster.ExportierenToolStripMenuItem.PerformClick()
                     Assert.Contains("<Verwendungszweck>Gehalt</Verwendungszweck>", File.ReadAllText(Path.Combine(Ordner, "Tabelle.xml")))
+                    Eingabe("Kop")
+                    Fenster.KopierenToolStripMenuItem.PerformClick()
+                    Eingabe("Tab")
+                    Fenster.ExportierenToolStripMenuItem.PerformClick()
+                    Assert.True(File.Exists("Kop.kon") And File.Exists("Tab.xml"))
+                    File.Delete("Kop.kon")
+                    File.Delete("Tab.xml")
                 End Sub)
     End Sub
 

@@ -127,6 +127,9 @@ Public Class DatenTests
                             Assert.Equal(Erwartet(Nr), Spalte(Fenster, Nr))
                         End If
                     Next
+                    Meldung(DialogResult.Cancel)
+                    Fenster.BeendenToolStripMenuItem.PerformClick()
+                    Assert.False(Fenster.IsDisposed)
                 End Sub)
     End Sub
 
@@ -158,6 +161,9 @@ Public Class DatenTests
                     Dialog(Of NummerierungsDialog)(Sub(d) d.NumericUpDown1.Value = 7, DialogResult.Cancel)
                     Fenster.BuchungenNeuNummerierenToolStripMenuItem.PerformClick()
                     Assert.Equal("65533|65534|65535|65535", Spalte(Fenster, 0))
+                    Meldung(DialogResult.Cancel)
+                    Fenster.BeendenToolStripMenuItem.PerformClick()
+                    Assert.False(Fenster.IsDisposed)
                 End Sub)
     End Sub
 

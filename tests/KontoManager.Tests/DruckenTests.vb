@@ -2,6 +2,9 @@ Imports System.Drawing.Printing
 
 Public Class DruckenTests
 
+    ''' <summary>Die Seiten, die die letzte Druckvorschau zeigt.</summary>
+    Private Shared Vorschauseiten As Integer
+
     ''' <summary>
     ''' Druckt über Datei > Drucken mit dem eingestellten Filter und liefert die gedruckten
     ''' Verwendungszwecke des letzten Druckdurchgangs mit ihrer Seite ("1:Zeile02").
@@ -23,7 +26,10 @@ Public Class DruckenTests
         AddHandler Fenster.PrintDocument1.PrintPage, Weiter
         AddHandler Fenster.PrintDocument1.BeginPrint, Beginn
         Dialog(Of DruckenDialog)(Filter)
-        Warten(Of PrintPreviewDialog)(Function() Fertig)
+        Warten(Of PrintPreviewDialog)(Function()
+                                          If Fertig Then Vorschauseiten = CType(GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Application.OpenForms.OfType(Of PrintPreviewDialog).Single().PrintPreviewControl), Array).Length
+                                          Return Fertig
+                                      End Function)
         Fenster.DruckenToolStripMenuItem.PerformClick()
         RemoveHandler Fenster.Label1.TextChanged, Merken
         RemoveHandler Fenster.PrintDocument1.PrintPage, Weiter
@@ -82,6 +88,7 @@ Public Class DruckenTests
                                                                      End Sub))
                     Dim Alle As String() = Drucken(Fenster, Sub(d) d.RadioButton8.Checked = True).Split(" "c)
                     Assert.Equal(95, Alle.Length)
+                    Assert.Equal(2, Vorschauseiten)
                     Assert.Equal("1:Zeile01", Alle(0))
                     Assert.Equal("2:Zeile95", Alle(94))
                     Assert.True(Alle.Count(Function(z) z.StartsWith("1:")) > 50)

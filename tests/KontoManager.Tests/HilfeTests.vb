@@ -8,6 +8,8 @@ Public Class HilfeTests
         Dim Hilfe As String = "", Über As String = "", Info As String = ""
         Starten(Sub(Fenster)
                     Dialog(Of HilfeDialog)(Sub(d) Hilfe = d.TextBox1.Text)
+                    Fenster.HilfeToolStripMenuItem.PerformClick()
+                    Assert.Equal("", Hilfe)
                     Fenster.HilfeAnzeigenToolStripMenuItem.PerformClick()
                     Dialog(Of AboutBox1)(Sub(d) Über = d.Label1.Text & " " & d.Label2.Text)
                     Fenster.InfoÜberKontoManagerToolStripMenuItem.PerformClick()

@@ -19,8 +19,12 @@ Public Class OptionenTests
                                               End Sub)
                     Fenster.OptionenToolStripMenuItem1.PerformClick()
                     Fenster.ComboBox1.SelectedIndex = (Now.Month Mod 12)
-                    Dialog(Of OptionenDialog)(Sub(d) Liste = String.Join("|", d.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & ";" & i.SubItems(1).Text & ";" & i.SubItems(2).Text)) & "|" & d.CheckBox1.Checked & d.NumericUpDown1.Value, DialogResult.Cancel)
+                    Dialog(Of OptionenDialog)(Sub(d)
+                                                  Liste = String.Join("|", d.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & ";" & i.SubItems(1).Text & ";" & i.SubItems(2).Text)) & "|" & d.CheckBox1.Checked & d.NumericUpDown1.Value
+                                                  d.Button1.PerformClick()
+                                              End Sub, DialogResult.Cancel)
                     Fenster.ToolStripButton2.PerformClick()
+                    Assert.Equal(1, Global.KontoManager.My.MyProject.Forms.OptionenDialog.ListView1.Items.Count)
                     Assert.Equal("Lastschrift", Wert("Konten\Neu\Optionen.opt", "Option1", "Art"))
                     Assert.Equal("Müll", Wert("Konten\Neu\Optionen.opt", "Option1", "Zweck"))
                 End Sub)
