@@ -155,9 +155,9 @@ Module Allgemein
         Dim WErg As String, I As Integer
         WErg = Wort
         For I = 1 To Len(Wort)
-            ' Relies on the Latin-1 layout, where A-Z and 192..223 sit 32 below their small
-            ' letters.
-            If (Asc(Mid$(Wort, I, 1)) >= 65 And Asc(Mid$(Wort, I, 1)) <= 90) Or (Asc(Mid$(Wort, I, 1)) >= 192 And Asc(Mid$(Wort, I, 1)) <= 223) Then _
+            ' Relies on the Latin-1 layout, where A-Z and 192..222 sit 32 below their small
+            ' letters; 223 is the sharp s, which is already small.
+            If (Asc(Mid$(Wort, I, 1)) >= 65 And Asc(Mid$(Wort, I, 1)) <= 90) Or (Asc(Mid$(Wort, I, 1)) >= 192 And Asc(Mid$(Wort, I, 1)) <= 222) Then _
             Mid$(WErg, I, 1) = Chr(Asc(Mid$(Wort, I, 1)) + 32)
         Next I
         Return WErg
@@ -350,6 +350,8 @@ Module Allgemein
             If I = 3 And (zH <> 0 Or zZ <> 0 Or zE <> 0) Then VorzString = VorzString + "milliarden"
             If I = 2 And (zH <> 0 Or zZ <> 0 Or zE <> 0) Then VorzString = VorzString + "millionen"
             If I = 1 And (zH <> 0 Or zZ <> 0 Or zE <> 0) Then VorzString = VorzString + "tausend"
+            ' Standing alone at the end, one is "eins", e.g. 101 gives "einhunderteins".
+            If I = 0 And zZ = 0 And zE = 1 Then VorzString = VorzString + "s"
             ZahlStr = ZeichenLöschen(ZahlStr, 1, 3)
         Next I
 
@@ -469,6 +471,9 @@ Module Allgemein
             ' Removes the trailing six letters of "sieben" before appending "siebtel".
             VorzString = ZeichenLöschen(VorzString, Len(VorzString) - 5, 6)
             VorzString = VorzString + "siebtel"
+        ElseIf zE = 8 And zZ = 0 Then
+            ' "acht" ends in t already, so only "el" is appended: "achtel".
+            VorzString = VorzString + "el"
         ElseIf zZ = 0 Or zZ = 1 Then
             VorzString = VorzString + "tel"
         Else
@@ -560,7 +565,7 @@ Module Allgemein
         Quotient = 0
 
         Select Case Zahl
-            Case 1
+            Case Is <= 1
                 Return False
             Case 2
                 Return True

@@ -13,7 +13,7 @@ Partial Public Class Hauptfenster
     Sub DatenblattÖffnen()
         Dim KontenPfad As String
         Dim Zeilenanzahl As Int32
-        Dim Betrag As Single
+        Dim Betrag As Double
         Dim Alt As String
         Dim Monatsanzahl As Int32
         Dim Jahr As Int32

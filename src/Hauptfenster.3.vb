@@ -248,7 +248,7 @@ Partial Public Class Hauptfenster
                     Label1.Text = MyDataTable(i - 1).Item(5).ToString
                     ' Farbabfrage und Betrag darstellung
                     TextArbeit = MyDataTable(i - 1).Item(5).ToString
-                    ' KetteZuBetrag turns the cell text into a Single; only its sign is used here.
+                    ' The amount is kept as a Single in Ganzbetrag; only its sign is used here.
                     Ganzbetrag = KetteZuBetrag(TextArbeit)
                     ' Zero and positive amounts print black. This must run before the brush below
                     ' is built, because the brush copies the colour.
@@ -313,9 +313,9 @@ Partial Public Class Hauptfenster
         ' account-number option; only the filter differs.
         If DruckenDialog.RadioButton2.Checked = True Then
             'Drucken für ausgewählte Datumsbereiche
-            Dim vondatum As Date = DruckenDialog.DateTimePicker1.Value
-            ' DateTimePicker values carry a time of day, and the comparison below uses the full
-            ' date and time, not just the day.
+            ' DateTimePicker values carry a time of day. The lower bound is taken from midnight,
+            ' so rows on its day print; the upper bound keeps its time of day.
+            Dim vondatum As Date = DruckenDialog.DateTimePicker1.Value.Date
             Dim bisdatum As Date = DruckenDialog.DateTimePicker2.Value
             Dim datum As Date
             ' Resumes at Anfang like every other option, and the date test runs on each row from
@@ -326,9 +326,7 @@ Partial Public Class Hauptfenster
                 ' that is not a date, including an empty cell, throws out of this handler.
                 datum = MyDataTable(i - 1).Item(1).ToString
                 ' The range is inclusive. An upper date earlier than the lower date leaves only
-                ' the lower bound, so every row from the lower date on prints. A row date without
-                ' a time of day counts as midnight, so it falls below a lower bound that holds a
-                ' later time on the same day.
+                ' the lower bound, so every row from the lower date on prints.
                 If (datum >= vondatum And bisdatum < vondatum) Or (datum >= vondatum And datum <= bisdatum) Then
 
                     Label1.Text = MyDataTable(i - 1).Item(0).ToString
@@ -518,25 +516,25 @@ Partial Public Class Hauptfenster
             'Drucken für einen Schlagwortbereich
             Dim begriff As String = DruckenDialog.TextBox1.Text
             ' Mode 0 needs an exact match and mode 1 needs the text to start with the term. Mode 2
-            ' checks from the first occurrence to the end, and mode 3 needs the term anywhere.
+            ' checks from the last occurrence to the end, and mode 3 needs the term anywhere.
             Dim such_ius As Integer '-für Suchoptionen festlegen
             Dim such_ioptionius As Integer '-für Suchoptionen festlegen
             ' Set again for each row; it decides whether that row prints.
             Dim bereichu As Boolean
             ' These lines run on every page call, so each page works out the mode again from the
             ' dialog text. SuchBegriff is a form field and keeps its value between calls.
-            If InStr(begriff, "*", vbBinaryCompare) = 0 Then such_ius = 0 : SuchBegriff = begriff '-kein "*"-Zeichen
+            If Strings.Left(begriff, 1) <> "*" And Strings.Right(begriff, 1) <> "*" Then such_ius = 0 : SuchBegriff = begriff '-kein "*"-Zeichen am Anfang oder Ende
             ' The checks run in order, and each later one overwrites the mode and term set by an
-            ' earlier one. An empty term throws here, because Mid needs a start of at least 1 and
-            ' Len of an empty text is 0. Example: "abc*" gives mode 1 with the term "abc".
-            If Mid(begriff, Len(begriff), 1) = "*" Then such_ius = 1 : SuchBegriff = Mid(begriff, 1, Len(begriff) - 1) '-"*"-Zeichen am Ende
+            ' earlier one. An empty term stays in mode 0. Example: "abc*" gives mode 1 with the
+            ' term "abc".
+            If Strings.Right(begriff, 1) = "*" Then such_ius = 1 : SuchBegriff = Mid(begriff, 1, Len(begriff) - 1) '-"*"-Zeichen am Ende
             ' Example: "*abc" gives mode 2 with the term "abc". Mid with a length past the end
             ' simply returns the rest.
             If Mid(begriff, 1, 1) = "*" Then such_ius = 2 : SuchBegriff = Mid(begriff, 2, Len(begriff)) '-"*"-Zeichen am Anfang
             ' Checked last, so a term with "*" at both ends ends up in mode 3 even though the two
             ' lines above already set modes 1 and 2. A lone "*" counts as both ends and leaves an
             ' empty term; Math.Max keeps the length from going negative.
-            If Mid(begriff, Len(begriff), 1) = "*" And Mid(begriff, 1, 1) = "*" Then such_ius = 3 : SuchBegriff = Mid(begriff, 2, Math.Max(Len(begriff) - 2, 0)) '-*Zeichen vorn und am Ende
+            If Strings.Right(begriff, 1) = "*" And Mid(begriff, 1, 1) = "*" Then such_ius = 3 : SuchBegriff = Mid(begriff, 2, Math.Max(Len(begriff) - 2, 0)) '-*Zeichen vorn und am Ende
             ' Resumes at Anfang like the other options.
             For i = Anfang To DataGridView1.RowCount
                 ' Only column 3 is searched.
@@ -553,8 +551,8 @@ Partial Public Class Hauptfenster
                         ' at position 1 of any non-empty text.
                         If InStr(TextArbeit, SuchBegriff) = 1 Then bereichu = True
                     Case 2
-                        such_ioptionius = InStr(TextArbeit, SuchBegriff)
-                        ' Takes the text from the first occurrence of the term to the end and
+                        such_ioptionius = InStrRev(TextArbeit, SuchBegriff)
+                        ' Takes the text from the last occurrence of the term to the end and
                         ' requires that rest to equal the term exactly. Example: the term "xyz"
                         ' matches "abcxyz", because it occurs at position 4 and the rest is "xyz".
                         ' It does not match "xyzabc".
@@ -760,7 +758,7 @@ Partial Public Class Hauptfenster
                 ' The filter reads the table cell, not the printed label, so shortening and colour
                 ' have no effect on it.
                 TextArbeit = MyDataTable(i - 1).Item(3).ToString
-                ' Converted by KetteZuBetrag into a Single, so the comparison below is made at
+                ' Converted by KetteZuBetrag and kept as a Single, so the comparison below is made at
                 ' Single precision.
                 Ganzbetrag = KetteZuBetrag(TextArbeit)
                 ' The range is inclusive. Example: from -50 to 0 prints balances from -50 up to

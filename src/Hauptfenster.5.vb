@@ -41,9 +41,9 @@ Partial Public Class Hauptfenster
             Dim Zeile1, Zeile2 As Integer
             Dim Datum1, Datum2 As Date
             Dim Text1, Text2 As String
-            Dim Betrag1, Betrag2 As Single
-            Dim Betrag3, Betrag4 As Single
-            Dim Saldo1, Saldo2 As Single
+            Dim Betrag1, Betrag2 As Double
+            Dim Betrag3, Betrag4 As Double
+            Dim Saldo1, Saldo2 As Double
             Dim X As String
 
 
@@ -118,11 +118,9 @@ Partial Public Class Hauptfenster
 
                                 X = MyDataTable(Bubble_2 - 1).Item(3).ToString
 
-                                ' KetteZuBetrag turns the cell text into an amount held as Single.
-                                ' Single keeps about seven significant digits. From 131,072
-                                ' upwards, values are stored in steps of 1/64, so 200000.01 is
-                                ' held as 200000.015625. The amount written back is formatted from
-                                ' that stored value and is not a copy of the original text.
+                                ' KetteZuBetrag turns the cell text into an amount held as Double.
+                                ' The amount written back is formatted from that value and is not
+                                ' a copy of the original text.
                                 Betrag1 = KetteZuBetrag(X)
                                 X = MyDataTable(Bubble_2).Item(3).ToString
 
@@ -624,7 +622,7 @@ Partial Public Class Hauptfenster
 
             ' Debit sort on column 3. Betrag1 and Betrag2 are parsed before the comparison and
             ' reused for the write-back, so the compared value and the written value are the same
-            ' Single.
+            ' Double.
             If SortierenDialog.RadioButton4.Checked = True Then
                 For Bubble_1 = 1 To DataGridView1.RowCount
                     For Bubble_2 = 1 To DataGridView1.RowCount - 1
@@ -943,9 +941,8 @@ Partial Public Class Hauptfenster
                 Next
             End If
 
-            ' Balance sort on column 5. Saldo1 and Saldo2 are parsed before the comparison. A
-            ' balance with more than about seven significant digits is compared and written back
-            ' as its rounded Single value.
+            ' Balance sort on column 5. Saldo1 and Saldo2 are parsed before the comparison and
+            ' written back as they were parsed.
             If SortierenDialog.RadioButton6.Checked = True Then
                 For Bubble_1 = 1 To DataGridView1.RowCount
                     For Bubble_2 = 1 To DataGridView1.RowCount - 1

@@ -40,7 +40,7 @@ Partial Public Class Hauptfenster
         ErsteLeerzeile = DataGridView1.RowCount
 
         Dim Kette As String
-        Dim Betrag As Single
+        Dim Betrag As Double
         Dim GeprüftesDatum As String
         Dim GeprüfteLaufendeNummer As Integer
 
@@ -85,11 +85,11 @@ Partial Public Class Hauptfenster
             ' must hold at least four entries. The check runs for every row, so each row below the
             ' limit shows its own message box.
             If OptionenDialog.CheckBox2.Checked = True And Einstellungen(3) = True And Stand < OptionenDialog.NumericUpDown2.Value Then
-                MsgBox("Vorsicht! Der Kontostand liegt unter Ihrem gewünschten Mindestguthaben!", MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.Question)
+                MsgBox("Vorsicht! Der Kontostand liegt unter Ihrem gewünschten Mindestguthaben!", MsgBoxStyle.Critical + MsgBoxStyle.OkCancel)
             End If
 
             If OptionenDialog.CheckBox1.Checked = True And Einstellungen(2) = True And Stand < OptionenDialog.NumericUpDown1.Value Then
-                MsgBox("Vorsicht! Sie haben das Kreditlimit für dieses Konto überschritten!", MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.Question)
+                MsgBox("Vorsicht! Sie haben das Kreditlimit für dieses Konto überschritten!", MsgBoxStyle.Critical + MsgBoxStyle.OkCancel)
             End If
 
         Next ZeilenZähler
@@ -170,6 +170,9 @@ Partial Public Class Hauptfenster
     End Sub
 
     Private Sub ZeileLöschenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZeileLöschenToolStripMenuItem.Click
+
+        ' CurrentRow is read below, so an empty grid ends the method here.
+        If DataGridView1.RowCount = 0 Then Exit Sub
 
         Dim InhaltNummer As Integer
         Dim MSGBX As Integer
@@ -361,6 +364,8 @@ Partial Public Class Hauptfenster
                 TBox.AutoCompleteSource = AutoCompleteSource.CustomSource
 
                 'Handler einfügen - ACHTUNG
+                ' The editing control is reused, so a handler from an earlier edit is removed first.
+                RemoveHandler TBox.TextChanged, AddressOf AutoVervollständigen
                 AddHandler TBox.TextChanged, AddressOf AutoVervollständigen
 
             End If
@@ -476,6 +481,7 @@ Partial Public Class Hauptfenster
 
             Dim BenutzerName As String
             BenutzerName = InputBox("Bitte geben Sie einen neuen Benutzernamen ein:")
+            BenutzerName = UnzulässigeZeichenentfernen(BenutzerName, False)
 
             If BenutzerName <> "" Then
 
@@ -487,10 +493,9 @@ Partial Public Class Hauptfenster
 
                 DatenblattÖffnen()
 
-            End If
+                Geändert = False
 
-            ' This is reset even when no name was entered.
-            Geändert = False
+            End If
 
         End If
 
@@ -580,9 +585,9 @@ Partial Public Class Hauptfenster
 
                 DatenblattÖffnen()
 
-            End If
+                Geändert = False
 
-            Geändert = False
+            End If
 
         End If
 

@@ -56,6 +56,9 @@ Partial Public Class Hauptfenster
             If SaveFileDialog1.ShowDialog = DialogResult.OK Then
                 Dim Datei As String = SaveFileDialog1.FileName
                 Ini.Pfad = Datei
+                Ini.WertSchreiben("Zeilen", "Max", DataGridView1.RowCount)
+                Ini.WertSchreiben("Konto", "Saldovortrag", SaldoVortrag)
+                Ini.WertSchreiben("Konto", "Stand", Stand)
 
                 For Index As Integer = 1 To DataGridView1.RowCount
                     Ini.WertSchreiben("Zeile" & Index, "Nummer", MyDataTable(Index - 1).Item(0))
@@ -75,6 +78,9 @@ Partial Public Class Hauptfenster
                     Datei &= ".kon"
                 End If
                 Ini.Pfad = Datei
+                Ini.WertSchreiben("Zeilen", "Max", DataGridView1.RowCount)
+                Ini.WertSchreiben("Konto", "Saldovortrag", SaldoVortrag)
+                Ini.WertSchreiben("Konto", "Stand", Stand)
 
                 For Index As Integer = 1 To DataGridView1.RowCount
                     Ini.WertSchreiben("Zeile" & Index, "Nummer", MyDataTable(Index - 1).Item(0))

@@ -519,12 +519,13 @@ Partial Public Class Hauptfenster
                     Dim SuchpunktPos As Integer
                     Dim InString As String
                     '-----------------------------------
-                    If InStr(SuchBegriffRaw, "*") = 0 Then
+                    ' A "*" inside the term is no wildcard; such a term is compared as it stands.
+                    If Strings.Left(SuchBegriffRaw, 1) <> "*" And Strings.Right(SuchBegriffRaw, 1) <> "*" Then
                         RichtigeSuche = 0
                         SuchBegriff = SuchBegriffRaw                                                'Gleicher Suchbegriff
                     End If
                     '-----------------------------------
-                    If Mid(SuchBegriffRaw, Len(SuchBegriffRaw), 1) = "*" Then
+                    If Strings.Right(SuchBegriffRaw, 1) = "*" Then
                         RichtigeSuche = 1
                         SuchBegriff = Mid(SuchBegriffRaw, 1, Len(SuchBegriffRaw) - 1)               'beginnt mit Suchbegriff
                     End If
@@ -536,7 +537,7 @@ Partial Public Class Hauptfenster
                         SuchBegriff = Mid(SuchBegriffRaw, 2, Len(SuchBegriffRaw))                   'endet mit Suchbegriff
                     End If
                     '-----------------------------------
-                    If Mid(SuchBegriffRaw, Len(SuchBegriffRaw), 1) = "*" And Mid(SuchBegriffRaw, 1, 1) = "*" Then
+                    If Strings.Right(SuchBegriffRaw, 1) = "*" And Mid(SuchBegriffRaw, 1, 1) = "*" Then
                         RichtigeSuche = 3
                         ' This check runs last so that a term with '*' at both ends overrides
                         ' what the two checks above set. For the single input "*", Len - 2 is
@@ -560,9 +561,9 @@ Partial Public Class Hauptfenster
                                 ' occurrence gives a larger position.
                                 If InStr(InString, SuchBegriff) = 1 Then [Continue](0) = True       'beginnt mit Suchbegriff
                             Case 2
-                                SuchpunktPos = InStr(InString, SuchBegriff)
+                                SuchpunktPos = InStrRev(InString, SuchBegriff)
                                 If SuchpunktPos <> 0 Then
-                                    ' The row matches only when the text from the first
+                                    ' The row matches only when the text from the last
                                     ' occurrence of the term to the end equals the term, that
                                     ' is, when that occurrence runs to the last character.
                                     If Mid(InString, SuchpunktPos, Len(InString) - SuchpunktPos + 1) = SuchBegriff Then

@@ -14,7 +14,7 @@ Partial Public Class Hauptfenster
     Dim MyDataTable As DataTable
     Dim Geladen As Boolean
     Dim Dr As DataRow
-    Dim Stand As Single
+    Dim Stand As Double
     Dim RegZeit As Integer
     Dim Gespielt As Boolean
     Dim Registriert As Boolean
@@ -31,7 +31,7 @@ Partial Public Class Hauptfenster
     Dim Sprungmarke As Integer
     Dim SpaltenNummer As Integer
     Dim Geändert As Boolean
-    Dim SaldoVortrag As Single
+    Dim SaldoVortrag As Double
     ''' <summary>
     ''' Bounds 0 to 8, nine slots; the load loop fills only 1 to 8, so index 0 stays False.
     ''' </summary>

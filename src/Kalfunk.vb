@@ -902,7 +902,7 @@ Module Kalfunk
             ' later and December's entries move to month 13.
             Case 215807 To 254812 '// Alter Römischer Kalender Feiertage mit Schaltjahren
 
-                Select Case (((Jahr - 1)) * -1) Mod 24
+                Select Case Jahr Mod 24
                     Case -22, -20, -19, -18, -16, -14, -12, -10, -8, -6, -4, -2, 0 : Schaltjahr = False
                     Case Else
                         Schaltjahr = True

@@ -3,7 +3,7 @@ Module Konten
     ''' <summary>
     ''' Betrag eines Zellentextes wie "1.234,56 €" oder "-30,00 €"; ein leerer Text gibt 0.
     ''' </summary>
-    Public Function KetteZuBetrag(ByVal Kette As Object) As Single
+    Public Function KetteZuBetrag(ByVal Kette As Object) As Double
         Return Betragformatieren(Convert.ToString(Kette))
     End Function
 

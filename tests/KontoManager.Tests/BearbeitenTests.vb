@@ -65,6 +65,8 @@ Public Class BearbeitenTests
                     Assert.Equal("Gehalt|Miete Garage", Zelle(Fenster, 2, 0) & "|" & Zelle(Fenster, 2, 2))
                     Assert.Equal("Stand: 1.010,00 €", Fenster.ToolStripStatusLabel3.Text)
                 End Sub)
+        BlattAnlegen("Neu", "0")
+        Starten(Sub(Fenster) Fenster.ZeileLöschenToolStripMenuItem.PerformClick())
     End Sub
 
     <Fact>

@@ -58,6 +58,7 @@ Public Class DateiTests
                     Eingabe(Path.Combine(Ordner, "Ko|pie"))
                     Fenster.KopierenToolStripMenuItem.PerformClick()
                     Assert.Equal("Gehalt", Wert(Path.Combine(Ordner, "Kopie.kon"), "Zeile1", "Zweck"))
+                    Assert.Equal("1|2000", Wert(Path.Combine(Ordner, "Kopie.kon"), "Zeilen", "Max") & "|" & Wert(Path.Combine(Ordner, "Kopie.kon"), "Konto", "Stand"))
                     Eingabe(Path.Combine(Ordner, "Tabelle"))
                     Fenster.ExportierenToolStripMenuItem.PerformClick()
                     Assert.Contains("<Verwendungszweck>Gehalt</Verwendungszweck>", File.ReadAllText(Path.Combine(Ordner, "Tabelle.xml")))

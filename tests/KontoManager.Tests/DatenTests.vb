@@ -88,6 +88,10 @@ Public Class DatenTests
                             d.RadioButton6.Checked = True
                             d.NumericUpDown8.Value = -500
                             d.NumericUpDown7.Value = 0
+                        End Sub,
+                        Sub(d)
+                            d.RadioButton3.Checked = True
+                            d.TextBox1.Text = ""
                         End Sub}
                     Dim Summen As New List(Of String)
                     For Each Kriterium In Kriterien
@@ -95,7 +99,7 @@ Public Class DatenTests
                         Assert.StartsWith("Statistik mit freier Eingabe der Suchbegriffe", Text)
                         Summen.Add(Text.Substring(Text.IndexOf("Saldo der") + 38, 10).Trim(" "c, "|"c))
                     Next
-                    Assert.Equal({"985,00 €", "-507,50 €", "477,50 €", "-515,00 €", "985,00 €", "-507,50 €"}, Summen)
+                    Assert.Equal({"985,00 €", "-507,50 €", "477,50 €", "-515,00 €", "985,00 €", "-507,50 €", "0,00 €"}, Summen)
                     Dialog(Of StatistikDialog)(Erweitert)
                     Dialog(Of ErweiterteStatistikDialog)(Sub(d) d.RadioButton1.Checked = True, DialogResult.Cancel)
                     Dialog(Of StatistikDialog)(Sub(d) d.RadioButton4.Checked = True, DialogResult.Cancel)
@@ -130,6 +134,16 @@ Public Class DatenTests
                     Meldung(DialogResult.Cancel)
                     Fenster.BeendenToolStripMenuItem.PerformClick()
                     Assert.False(Fenster.IsDisposed)
+                End Sub)
+        BlattAnlegen("Neu", "0", "02.12.2026|Auto|200.000,01 €|", "01.12.2026|Lohn||200.000,02 €")
+        Starten(Sub(Fenster)
+                    Dialog(Of SortierenDialog)(Sub(d)
+                                                   d.RadioButton2.Checked = True
+                                                   d.RadioButton12.Checked = True
+                                               End Sub)
+                    Fenster.SortierenToolStripMenuItem.PerformClick()
+                    Assert.Equal("|200.000,01 €", Spalte(Fenster, 3))
+                    Assert.Equal("0,01 €|-200.000,01 €", Spalte(Fenster, 5))
                 End Sub)
     End Sub
 

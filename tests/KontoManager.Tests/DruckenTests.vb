@@ -69,11 +69,20 @@ Public Class DruckenTests
                             d.NumericUpDown8.Value = -600
                             d.NumericUpDown7.Value = 0
                         End Sub,
-                        Sub(d) d.RadioButton7.Checked = True}
+                        Sub(d) d.RadioButton7.Checked = True,
+                        Sub(d)
+                            d.RadioButton2.Checked = True
+                            d.DateTimePicker1.Value = #12/9/2026 8:00:00 AM#
+                            d.DateTimePicker2.Value = #12/9/2026 11:00:00 PM#
+                        End Sub,
+                        Sub(d)
+                            d.RadioButton3.Checked = True
+                            d.TextBox1.Text = ""
+                        End Sub}
                     Fenster.DataGridView1.ClearSelection()
                     Fenster.DataGridView1.Rows(1).Selected = True
                     Assert.Equal({"1:Zeile2 Gehalt 1:Zeile3 Miete Garage", "1:Zeile1 Miete", "1:Zeile3 Miete Garage", "1:Zeile1 Miete", "1:Zeile1 Miete 1:Zeile3 Miete Garage",
-                                  "1:Zeile1 Miete", "1:Zeile2 Gehalt", "1:Zeile1 Miete", "1:Zeile2 Gehalt"}, Filter.Select(Function(f) Drucken(Fenster, f)))
+                                  "1:Zeile1 Miete", "1:Zeile2 Gehalt", "1:Zeile1 Miete", "1:Zeile2 Gehalt", "1:Zeile3 Miete Garage", ""}, Filter.Select(Function(f) Drucken(Fenster, f)))
                 End Sub)
     End Sub
 
