@@ -8,13 +8,11 @@ Partial Public Class Hauptfenster
         ' to resume from into the next call, so it must hold the first row number when a job
         ' starts. All positions below are millimetres on a page 297 mm tall, with 15 mm kept free
         ' at top and bottom.
-        Dim pen As Pen = New Pen(Color.Black, 1)
-        Dim pen2 As Pen = New Pen(Color.Red, 1)
         Dim g As Graphics = e.Graphics
         Dim YPos As Integer
         Dim XPos As Integer
         Dim TextArbeit As String '-für Text
-        Dim NoeGroesse As Integer
+        Dim Schriftgröße As Integer
         Dim Einheit As Integer
         Dim Zeichensatz As Integer
         Dim NameF As Integer
@@ -25,17 +23,17 @@ Partial Public Class Hauptfenster
         Dim endeF As Integer
         Dim Pnamef As String
         Dim Psizef As String
-        Dim endalleszeichen As Integer
+        Dim Kommastelle As Integer
         Dim Ganzbetrag As Single
-        Dim Kursivbool As Boolean
-        Dim HoeheXN As Integer
+        Dim Vertikalschrift As Boolean
+        Dim Labelhöhe As Integer
 
         ' Ends the job unless a block below finds the page full. If no option is checked, or no
         ' row passes the filter, this call prints nothing and stops the job.
         e.HasMorePages = False
         ' Read once, before any row sets Label1's text, so all rows on this page share one font
         ' size and one line step.
-        HoeheXN = Label1.Height
+        Labelhöhe = Label1.Height
         'Druck mit festen Einheiten
         XPos = 15
         ' This is the top margin. The page-break test below subtracts the same 15 from the 297 mm
@@ -93,14 +91,14 @@ Partial Public Class Hauptfenster
                     ' the example this is Mid(text, 13, 18 - 8 - 7), which returns "Abc".
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
                     ' Divides the label height in pixels by 3.7795275591 pixels per millimetre.
                     ' The result is stored as an Integer, so it is rounded half to even. A 23
                     ' pixel label gives 6.09, which becomes 6, and that number is then used as a
                     ' size in the label font's own unit. A label under 2 pixels high gives 0, and
                     ' the Font constructor rejects a size of 0.
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     ' Skips "Units=" (6 characters) and ", " (2). In the example this is Mid(text,
                     ' 35, 1), which is "3"; as a GraphicsUnit that is Point. Val reads only the
                     ' leading number.
@@ -108,10 +106,9 @@ Partial Public Class Hauptfenster
                     ' Skips "GdiCharSet=" (11 characters) and ", " (2). The value goes into a Byte
                     ' parameter of Font, so it must stay within 0 to 255.
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    ' Only the exact text "False" gives False; any other text gives True. The flag
-                    ' is passed to Font as its gdiVerticalFont argument, not as a font style.
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    ' Only the exact text "False" gives False; any other text gives True.
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     ' The brush colour is copied from Label1.ForeColor here, so any colour change
                     ' for a column has to happen before this point.
                     Dim a As Byte = Label1.ForeColor.A
@@ -122,7 +119,7 @@ Partial Public Class Hauptfenster
                     ' Centres column 1 on 15 mm by taking off half the label width converted to
                     ' millimetres. Point takes whole numbers, so the result is rounded. A 75 pixel
                     ' label is 19.84 mm wide, half of that is 9.92, and the text starts at 5 mm.
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point((15 - Label1.Width / 3.7795275591 / 2), YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point((15 - Label1.Width / 3.7795275591 / 2), YPos))
 
                     ' Column 2 is left-aligned, so its width is not used.
                     Label1.Text = MyDataTable(i - 1).Item(1).ToString
@@ -136,13 +133,13 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
@@ -151,7 +148,7 @@ Partial Public Class Hauptfenster
                     ' Starts at 18 mm. Einheit and Zeichensatz convert implicitly to GraphicsUnit
                     ' and Byte here. The same Font constructor is chosen as in column 1, even
                     ' though the casts differ.
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Kursivbool), Brushfarbe, New Point(15 + 3, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Vertikalschrift), Brushfarbe, New Point(15 + 3, YPos))
 
                     ' Column 3 is also the column the search option tests.
                     Label1.Text = MyDataTable(i - 1).Item(2).ToString
@@ -173,20 +170,20 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
                     ' Left-aligned at 34 mm; the shortened text starts here.
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(20 + 14, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(20 + 14, YPos))
 
                     ' Column 4 is the column the balance option filters on.
                     Label1.Text = MyDataTable(i - 1).Item(3).ToString
@@ -200,20 +197,20 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
                     ' Centred on 151 mm, using the same half-width rule and rounding as column 1.
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     ' Column 5 is the column the sum option filters on.
                     Label1.Text = MyDataTable(i - 1).Item(4).ToString
@@ -227,20 +224,20 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
                     ' Centred on 173 mm, using the same half-width rule as column 1.
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
 
 
                     ' The text is set before the colour test, so the width read at the DrawString
@@ -263,13 +260,13 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
@@ -277,17 +274,17 @@ Partial Public Class Hauptfenster
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
                     ' Centred on 195 mm. A 60 pixel label is 15.87 mm wide, so the text starts at
                     ' 195 - 7.94, which rounds to 187.
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     ' YPos is an Integer, so the sum is rounded half to even. A size of 6 steps 3
                     ' mm per row. A size of 5 goes 15, 18, 20, 22, 24: the first step rounds 17.5
                     ' up to 18, and every later step rounds 20.5, 22.5 and so on down to the even
                     ' value.
-                    YPos = YPos + NoeGroesse / 2 '-Schreibposition um eine Zeile weiterstellen
+                    YPos = YPos + Schriftgröße / 2 '-Schreibposition um eine Zeile weiterstellen
                     ' With a size of 6 the limit is 297 - 15 - 3 = 279. Rows are drawn at 15, 18
                     ' and so on up to 279, which is 89 rows. The row drawn at 279 moves YPos to
                     ' 282, and that triggers the break.
-                    If YPos > 297 - 15 - NoeGroesse / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
+                    If YPos > 297 - 15 - Schriftgröße / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
                         ' The next call starts one row after the last row printed, so rows the
                         ' filter already skipped before it are not tested again. When the break
                         ' happens on the last row, Anfang passes RowCount and the next call prints
@@ -342,13 +339,13 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     Dim a As Byte = Label1.ForeColor.A
                     Dim r As Byte = Label1.ForeColor.R
                     Dim gr As Byte = Label1.ForeColor.G
@@ -356,7 +353,7 @@ Partial Public Class Hauptfenster
                     Dim Brushfarbe As Brush = New SolidBrush(Color.FromArgb(a, r, gr, b))
                     ' Column 1 is centred on 15 mm, with the same font parsing and rounding as in
                     ' the account-number option.
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point((15 - Label1.Width / 3.7795275591 / 2), YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point((15 - Label1.Width / 3.7795275591 / 2), YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(1).ToString
                     ' Inhalt Label 2
@@ -369,19 +366,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Kursivbool), Brushfarbe, New Point(15 + 3, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Vertikalschrift), Brushfarbe, New Point(15 + 3, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(2).ToString
                     ' Inhalt Label 3   '------Abschneiden,falls der Text zum Druck zu lang ist
@@ -398,19 +395,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(20 + 14, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(20 + 14, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(3).ToString
                     ' Inhalt Label 4
@@ -423,19 +420,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(4).ToString
                     ' Inhalt Label 5
@@ -448,19 +445,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
 
 
                     Label1.Text = MyDataTable(i - 1).Item(5).ToString
@@ -479,24 +476,24 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     ' Same step rounding as before: a size of 6 advances 3 mm.
-                    YPos = YPos + NoeGroesse / 2 '-Schreibposition um eine Zeile weiterstellen
+                    YPos = YPos + Schriftgröße / 2 '-Schreibposition um eine Zeile weiterstellen
                     ' Same limit as before: 279 mm for a size of 6, which gives 89 rows per page.
-                    If YPos > 297 - 15 - NoeGroesse / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
+                    If YPos > 297 - 15 - Schriftgröße / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
                         ' The next page resumes after this row.
                         Anfang = i + 1
                         Seiten = Seiten + 1
@@ -517,55 +514,55 @@ Partial Public Class Hauptfenster
             Dim begriff As String = DruckenDialog.TextBox1.Text
             ' Mode 0 needs an exact match and mode 1 needs the text to start with the term. Mode 2
             ' checks from the last occurrence to the end, and mode 3 needs the term anywhere.
-            Dim such_ius As Integer '-für Suchoptionen festlegen
-            Dim such_ioptionius As Integer '-für Suchoptionen festlegen
+            Dim Suchart As Integer '-für Suchoptionen festlegen
+            Dim SuchpunktPos As Integer '-für Suchoptionen festlegen
             ' Set again for each row; it decides whether that row prints.
-            Dim bereichu As Boolean
+            Dim Gefunden As Boolean
             ' These lines run on every page call, so each page works out the mode again from the
             ' dialog text. SuchBegriff is a form field and keeps its value between calls.
-            If Strings.Left(begriff, 1) <> "*" And Strings.Right(begriff, 1) <> "*" Then such_ius = 0 : SuchBegriff = begriff '-kein "*"-Zeichen am Anfang oder Ende
+            If Strings.Left(begriff, 1) <> "*" And Strings.Right(begriff, 1) <> "*" Then Suchart = 0 : SuchBegriff = begriff '-kein "*"-Zeichen am Anfang oder Ende
             ' The checks run in order, and each later one overwrites the mode and term set by an
             ' earlier one. An empty term stays in mode 0. Example: "abc*" gives mode 1 with the
             ' term "abc".
-            If Strings.Right(begriff, 1) = "*" Then such_ius = 1 : SuchBegriff = Mid(begriff, 1, Len(begriff) - 1) '-"*"-Zeichen am Ende
+            If Strings.Right(begriff, 1) = "*" Then Suchart = 1 : SuchBegriff = Mid(begriff, 1, Len(begriff) - 1) '-"*"-Zeichen am Ende
             ' Example: "*abc" gives mode 2 with the term "abc". Mid with a length past the end
             ' simply returns the rest.
-            If Mid(begriff, 1, 1) = "*" Then such_ius = 2 : SuchBegriff = Mid(begriff, 2, Len(begriff)) '-"*"-Zeichen am Anfang
+            If Mid(begriff, 1, 1) = "*" Then Suchart = 2 : SuchBegriff = Mid(begriff, 2, Len(begriff)) '-"*"-Zeichen am Anfang
             ' Checked last, so a term with "*" at both ends ends up in mode 3 even though the two
             ' lines above already set modes 1 and 2. A lone "*" counts as both ends and leaves an
             ' empty term; Math.Max keeps the length from going negative.
-            If Strings.Right(begriff, 1) = "*" And Mid(begriff, 1, 1) = "*" Then such_ius = 3 : SuchBegriff = Mid(begriff, 2, Math.Max(Len(begriff) - 2, 0)) '-*Zeichen vorn und am Ende
+            If Strings.Right(begriff, 1) = "*" And Mid(begriff, 1, 1) = "*" Then Suchart = 3 : SuchBegriff = Mid(begriff, 2, Math.Max(Len(begriff) - 2, 0)) '-*Zeichen vorn und am Ende
             ' Resumes at Anfang like the other options.
             For i = Anfang To DataGridView1.RowCount
                 ' Only column 3 is searched.
                 TextArbeit = MyDataTable(i - 1).Item(2).ToString
                 ' Reset per row, so a match on one row does not carry over to the next.
-                bereichu = False
-                Select Case such_ius '-Sucharten
+                Gefunden = False
+                Select Case Suchart '-Sucharten
                     Case 0
                         ' Here and in the InStr calls below, the case rule comes from the file's
                         ' Option Compare setting, not from vbBinaryCompare.
-                        If TextArbeit = SuchBegriff Then bereichu = True
+                        If TextArbeit = SuchBegriff Then Gefunden = True
                     Case 1
                         ' Position 1 means the text starts with the term. An empty term is found
                         ' at position 1 of any non-empty text.
-                        If InStr(TextArbeit, SuchBegriff) = 1 Then bereichu = True
+                        If InStr(TextArbeit, SuchBegriff) = 1 Then Gefunden = True
                     Case 2
-                        such_ioptionius = InStrRev(TextArbeit, SuchBegriff)
+                        SuchpunktPos = InStrRev(TextArbeit, SuchBegriff)
                         ' Takes the text from the last occurrence of the term to the end and
                         ' requires that rest to equal the term exactly. Example: the term "xyz"
                         ' matches "abcxyz", because it occurs at position 4 and the rest is "xyz".
                         ' It does not match "xyzabc".
-                        If such_ioptionius <> 0 Then If Mid(TextArbeit, such_ioptionius, Len(TextArbeit) - such_ioptionius + 1) = SuchBegriff Then bereichu = True
+                        If SuchpunktPos <> 0 Then If Mid(TextArbeit, SuchpunktPos, Len(TextArbeit) - SuchpunktPos + 1) = SuchBegriff Then Gefunden = True
                     Case 3
-                        such_ioptionius = InStr(TextArbeit, SuchBegriff)
+                        SuchpunktPos = InStr(TextArbeit, SuchBegriff)
                         ' Any occurrence prints the row. With a lone "*" the term is empty, and
                         ' InStr finds an empty term at position 1 of any non-empty text, so every
                         ' row with a non-empty column 3 prints.
-                        If such_ioptionius <> 0 Then bereichu = True
+                        If SuchpunktPos <> 0 Then Gefunden = True
                 End Select
                 ' Printing from here on is the same as in the account-number option.
-                If bereichu = True Then
+                If Gefunden = True Then
                     Label1.Text = MyDataTable(i - 1).Item(0).ToString
                     ' Reset so a red amount from the previous row does not colour this row.
                     Label1.ForeColor = Color.Black
@@ -579,20 +576,20 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     Dim a As Byte = Label1.ForeColor.A
                     Dim r As Byte = Label1.ForeColor.R
                     Dim gr As Byte = Label1.ForeColor.G
                     Dim b As Byte = Label1.ForeColor.B
                     Dim Brushfarbe As Brush = New SolidBrush(Color.FromArgb(a, r, gr, b))
                     ' Column 1 is centred on 15 mm.
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(15 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(15 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(1).ToString
                     ' Inhalt Label 2
@@ -605,19 +602,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Kursivbool), Brushfarbe, New Point(15 + 3, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Vertikalschrift), Brushfarbe, New Point(15 + 3, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(2).ToString
                     ' Inhalt Label 3   '------Abschneiden,falls der Text zum Druck zu lang ist
@@ -634,19 +631,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(20 + 14, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(20 + 14, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(3).ToString
                     ' Inhalt Label 4
@@ -659,19 +656,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(4).ToString
                     ' Inhalt Label 5
@@ -684,19 +681,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
 
 
                     Label1.Text = MyDataTable(i - 1).Item(5).ToString
@@ -715,24 +712,24 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     ' Same step as in the other options.
-                    YPos = YPos + NoeGroesse / 2 '-Schreibposition um eine Zeile weiterstellen
+                    YPos = YPos + Schriftgröße / 2 '-Schreibposition um eine Zeile weiterstellen
                     ' Same bottom limit as in the other options.
-                    If YPos > 297 - 15 - NoeGroesse / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
+                    If YPos > 297 - 15 - Schriftgröße / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
                         ' Resume point for the next call. The search mode and term are worked out
                         ' again on that call.
                         Anfang = i + 1
@@ -778,19 +775,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     Dim a As Byte = Label1.ForeColor.A
                     Dim r As Byte = Label1.ForeColor.R
                     Dim gr As Byte = Label1.ForeColor.G
                     Dim b As Byte = Label1.ForeColor.B
                     Dim Brushfarbe As Brush = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(15 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(15 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(1).ToString
                     ' Inhalt Label 2
@@ -803,19 +800,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Kursivbool), Brushfarbe, New Point(15 + 3, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Vertikalschrift), Brushfarbe, New Point(15 + 3, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(2).ToString
                     ' Inhalt Label 3   '------Abschneiden,falls der Text zum Druck zu lang ist
@@ -832,19 +829,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(20 + 14, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(20 + 14, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(3).ToString
                     ' Inhalt Label 4
@@ -857,19 +854,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(4).ToString
                     ' Inhalt Label 5
@@ -882,19 +879,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
 
 
                     Label1.Text = MyDataTable(i - 1).Item(5).ToString
@@ -914,24 +911,24 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     ' Same step as before.
-                    YPos = YPos + NoeGroesse / 2 '-Schreibposition um eine Zeile weiterstellen
+                    YPos = YPos + Schriftgröße / 2 '-Schreibposition um eine Zeile weiterstellen
                     ' Same limit as before.
-                    If YPos > 297 - 15 - NoeGroesse / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
+                    If YPos > 297 - 15 - Schriftgröße / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
                         ' The next call resumes after this row.
                         Anfang = i + 1
                         Seiten = Seiten + 1
@@ -971,19 +968,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     Dim a As Byte = Label1.ForeColor.A
                     Dim r As Byte = Label1.ForeColor.R
                     Dim gr As Byte = Label1.ForeColor.G
                     Dim b As Byte = Label1.ForeColor.B
                     Dim Brushfarbe As Brush = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(15 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(15 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(1).ToString
                     ' Inhalt Label 2
@@ -996,19 +993,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Kursivbool), Brushfarbe, New Point(15 + 3, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Vertikalschrift), Brushfarbe, New Point(15 + 3, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(2).ToString
                     ' Inhalt Label 3   '------Abschneiden,falls der Text zum Druck zu lang ist
@@ -1025,19 +1022,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(20 + 14, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(20 + 14, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(3).ToString
                     ' Inhalt Label 4
@@ -1050,19 +1047,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(4).ToString
                     ' Inhalt Label 5
@@ -1075,19 +1072,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
 
 
                     Label1.Text = MyDataTable(i - 1).Item(5).ToString
@@ -1106,24 +1103,24 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     ' Same step as before.
-                    YPos = YPos + NoeGroesse / 2 '-Schreibposition um eine Zeile weiterstellen
+                    YPos = YPos + Schriftgröße / 2 '-Schreibposition um eine Zeile weiterstellen
                     ' Same limit as before.
-                    If YPos > 297 - 15 - NoeGroesse / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
+                    If YPos > 297 - 15 - Schriftgröße / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
                         ' The next call resumes after this row.
                         Anfang = i + 1
                         Seiten = Seiten + 1
@@ -1165,19 +1162,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     Dim a As Byte = Label1.ForeColor.A
                     Dim r As Byte = Label1.ForeColor.R
                     Dim gr As Byte = Label1.ForeColor.G
                     Dim b As Byte = Label1.ForeColor.B
                     Dim Brushfarbe As Brush = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(15 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(15 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(1).ToString
                     ' Inhalt Label 2
@@ -1190,19 +1187,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Kursivbool), Brushfarbe, New Point(15 + 3, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Vertikalschrift), Brushfarbe, New Point(15 + 3, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(2).ToString
                     ' Inhalt Label 3   '------Abschneiden,falls der Text zum Druck zu lang ist
@@ -1219,19 +1216,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(20 + 14, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(20 + 14, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(3).ToString
                     ' Inhalt Label 4
@@ -1244,19 +1241,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(4).ToString
                     ' Inhalt Label 5
@@ -1269,19 +1266,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
 
 
                     Label1.Text = MyDataTable(i - 1).Item(5).ToString
@@ -1300,24 +1297,24 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     ' Same step as before.
-                    YPos = YPos + NoeGroesse / 2 '-Schreibposition um eine Zeile weiterstellen
+                    YPos = YPos + Schriftgröße / 2 '-Schreibposition um eine Zeile weiterstellen
                     ' Same limit as before.
-                    If YPos > 297 - 15 - NoeGroesse / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
+                    If YPos > 297 - 15 - Schriftgröße / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
                         ' The next call resumes after this row.
                         Anfang = i + 1
                         Seiten = Seiten + 1
@@ -1354,19 +1351,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     Dim a As Byte = Label1.ForeColor.A
                     Dim r As Byte = Label1.ForeColor.R
                     Dim gr As Byte = Label1.ForeColor.G
                     Dim b As Byte = Label1.ForeColor.B
                     Dim Brushfarbe As Brush = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(15 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(15 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(1).ToString
                     ' Inhalt Label 2
@@ -1379,19 +1376,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Kursivbool), Brushfarbe, New Point(15 + 3, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Vertikalschrift), Brushfarbe, New Point(15 + 3, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(2).ToString
                     ' Inhalt Label 3   '------Abschneiden,falls der Text zum Druck zu lang ist
@@ -1408,19 +1405,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(20 + 14, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(20 + 14, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(3).ToString
                     ' Inhalt Label 4
@@ -1433,19 +1430,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     Label1.Text = MyDataTable(i - 1).Item(4).ToString
                     ' Inhalt Label 5
@@ -1458,19 +1455,19 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
 
 
                     Label1.Text = MyDataTable(i - 1).Item(5).ToString
@@ -1489,24 +1486,24 @@ Partial Public Class Hauptfenster
                     endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                     Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                     Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                    endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                    If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                    NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                    Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                    If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                    Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                     Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                     Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                    If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                    Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                    If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                     a = Label1.ForeColor.A
                     r = Label1.ForeColor.R
                     gr = Label1.ForeColor.G
                     b = Label1.ForeColor.B
                     Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                    g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
+                    g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
 
                     ' Same step as before.
-                    YPos = YPos + NoeGroesse / 2 '-Schreibposition um eine Zeile weiterstellen
+                    YPos = YPos + Schriftgröße / 2 '-Schreibposition um eine Zeile weiterstellen
                     ' Same limit as before.
-                    If YPos > 297 - 15 - NoeGroesse / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
+                    If YPos > 297 - 15 - Schriftgröße / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
                         ' The next call resumes after this row.
                         Anfang = i + 1
                         Seiten = Seiten + 1
@@ -1538,19 +1535,19 @@ Partial Public Class Hauptfenster
                 endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                 Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                 Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                 Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                 Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                 Dim a As Byte = Label1.ForeColor.A
                 Dim r As Byte = Label1.ForeColor.R
                 Dim gr As Byte = Label1.ForeColor.G
                 Dim b As Byte = Label1.ForeColor.B
                 Dim Brushfarbe As Brush = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(15 - Label1.Width / 3.7795275591 / 2, YPos))
+                g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(15 - Label1.Width / 3.7795275591 / 2, YPos))
 
                 Label1.Text = MyDataTable(i - 1).Item(1).ToString
                 ' Inhalt Label 2
@@ -1563,19 +1560,19 @@ Partial Public Class Hauptfenster
                 endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                 Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                 Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                 Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                 Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                 a = Label1.ForeColor.A
                 r = Label1.ForeColor.R
                 gr = Label1.ForeColor.G
                 b = Label1.ForeColor.B
                 Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Kursivbool), Brushfarbe, New Point(15 + 3, YPos))
+                g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, CType(Zeichensatz, Integer), Vertikalschrift), Brushfarbe, New Point(15 + 3, YPos))
 
                 Label1.Text = MyDataTable(i - 1).Item(2).ToString
                 ' Inhalt Label 3   '------Abschneiden,falls der Text zum Druck zu lang ist
@@ -1592,19 +1589,19 @@ Partial Public Class Hauptfenster
                 endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                 Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                 Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                 Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                 Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                 a = Label1.ForeColor.A
                 r = Label1.ForeColor.R
                 gr = Label1.ForeColor.G
                 b = Label1.ForeColor.B
                 Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(20 + 14, YPos))
+                g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(20 + 14, YPos))
 
                 Label1.Text = MyDataTable(i - 1).Item(3).ToString
                 ' Inhalt Label 4
@@ -1617,19 +1614,19 @@ Partial Public Class Hauptfenster
                 endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                 Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                 Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                 Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                 Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                 a = Label1.ForeColor.A
                 r = Label1.ForeColor.R
                 gr = Label1.ForeColor.G
                 b = Label1.ForeColor.B
                 Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, Einheit, Zeichensatz, Kursivbool), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
+                g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, Einheit, Zeichensatz, Vertikalschrift), Brushfarbe, New Point(151 - Label1.Width / 3.7795275591 / 2, YPos))
 
                 Label1.Text = MyDataTable(i - 1).Item(4).ToString
                 ' Inhalt Label 5
@@ -1642,19 +1639,19 @@ Partial Public Class Hauptfenster
                 endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                 Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                 Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                 Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                 Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                 a = Label1.ForeColor.A
                 r = Label1.ForeColor.R
                 gr = Label1.ForeColor.G
                 b = Label1.ForeColor.B
                 Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
+                g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(173 - Label1.Width / 3.7795275591 / 2, YPos))
 
 
                 Label1.Text = MyDataTable(i - 1).Item(5).ToString
@@ -1673,25 +1670,25 @@ Partial Public Class Hauptfenster
                 endeF = InStr(TextArbeit, "]", vbBinaryCompare)
                 Pnamef = Mid(TextArbeit, NameF + 5, SizeF - NameF - 7)
                 Psizef = Mid(TextArbeit, SizeF + 5, UnitF - SizeF - 7)
-                endalleszeichen = InStr(Psizef, ",", vbBinaryCompare)
-                If endalleszeichen <> 0 Then Mid(Psizef, endalleszeichen, 1) = "."
-                NoeGroesse = HoeheXN / 3.7795275591   '----Zeichengröße zum Zeichnen
+                Kommastelle = InStr(Psizef, ",", vbBinaryCompare)
+                If Kommastelle <> 0 Then Mid(Psizef, Kommastelle, 1) = "."
+                Schriftgröße = Labelhöhe / 3.7795275591   '----Zeichengröße zum Zeichnen
                 Einheit = Val(Mid(TextArbeit, UnitF + 6, GdiCharSetF - UnitF - 8))
                 Zeichensatz = Val(Mid(TextArbeit, GdiCharSetF + 11, GdiVerticalFontF - GdiCharSetF - 13))
-                Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - endalleszeichen - 16)
-                If Psizef = "False" Then Kursivbool = False Else Kursivbool = True
+                Psizef = Mid(TextArbeit, GdiVerticalFontF + 16, endeF - Kommastelle - 16)
+                If Psizef = "False" Then Vertikalschrift = False Else Vertikalschrift = True
                 a = Label1.ForeColor.A
                 r = Label1.ForeColor.R
                 gr = Label1.ForeColor.G
                 b = Label1.ForeColor.B
                 Brushfarbe = New SolidBrush(Color.FromArgb(a, r, gr, b))
-                g.DrawString(Label1.Text, New Font(Pnamef, NoeGroesse, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Kursivbool), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
+                g.DrawString(Label1.Text, New Font(Pnamef, Schriftgröße, FontStyle.Regular, CType(Einheit, GraphicsUnit), Zeichensatz, Vertikalschrift), Brushfarbe, New Point(195 - Label1.Width / 3.7795275591 / 2, YPos))
 
                 ' Same step as before.
-                YPos = YPos + NoeGroesse / 2 '-Schreibposition um eine Zeile weiterstellen
+                YPos = YPos + Schriftgröße / 2 '-Schreibposition um eine Zeile weiterstellen
                 ' With a size of 6 a page holds 89 rows, so 200 rows print on 3 pages of 89, 89
                 ' and 22.
-                If YPos > 297 - 15 - NoeGroesse / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
+                If YPos > 297 - 15 - Schriftgröße / 2 Then '-Überlauf nach unten abfragen und Seitenwechsel anfordern
                     ' The next call resumes after this row.
                     Anfang = i + 1
                     Seiten = Seiten + 1

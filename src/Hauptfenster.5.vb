@@ -17,7 +17,7 @@ Partial Public Class Hauptfenster
             SortierenDialog.ShowDialog()
         Else
 
-            ' Automatic sorting presets RadioButton12, which makes E_Option True and the
+            ' Automatic sorting presets RadioButton12, which makes Aufsteigend True and the
             ' comparisons ascending, and RadioButton2, the date choice. Together with the closing
             ' If at the end of the method, this combination runs a date sort followed by an
             ' entry-number sort. If the other choice buttons share a container with RadioButton2,
@@ -37,7 +37,7 @@ Partial Public Class Hauptfenster
             ' 1) and suffix 2 to the later row (Bubble_2). Columns are 0 entry number, 1 date, 2
             ' text, 3 debit, 4 credit and 5 balance. Debit uses Betrag1 and Betrag2, credit uses
             ' Betrag3 and Betrag4.
-            Dim E_Option As Boolean
+            Dim Aufsteigend As Boolean
             Dim Zeile1, Zeile2 As Integer
             Dim Datum1, Datum2 As Date
             Dim Text1, Text2 As String
@@ -50,7 +50,7 @@ Partial Public Class Hauptfenster
             ' True sorts ascending: every block swaps a pair when the later row's key is smaller
             ' than the earlier row's. False reverses the comparison and sorts descending. The
             ' value is read once, so all passes in this call use the same direction.
-            E_Option = SortierenDialog.RadioButton12.Checked
+            Aufsteigend = SortierenDialog.RadioButton12.Checked
 
             ' A date that does not read as one becomes "30.12.1899", as SaldenNeuBerechnen
             ' writes it, before the sort converts the dates.
@@ -82,7 +82,7 @@ Partial Public Class Hauptfenster
                         ' Values outside the Integer range throw an OverflowException.
                         Zeile1 = Val(MyDataTable(Bubble_2 - 1).Item(0).ToString)
                         Zeile2 = Val(MyDataTable(Bubble_2).Item(0).ToString)
-                        If E_Option = True Then
+                        If Aufsteigend = True Then
                             ' Equal numbers are not swapped, so rows with the same entry number
                             ' keep their relative order.
                             If Zeile2 < Zeile1 Then
@@ -286,7 +286,7 @@ Partial Public Class Hauptfenster
                     For Bubble_2 = 1 To DataGridView1.RowCount - 1
                         Datum1 = MyDataTable(Bubble_2 - 1).Item(1).ToString
                         Datum2 = MyDataTable(Bubble_2).Item(1).ToString
-                        If E_Option = True Then
+                        If Aufsteigend = True Then
                             ' The comparison uses Date values, so the order is chronological
                             ' rather than by cell text. Two dates on the same day compare by their
                             ' time part, if the text carried one.
@@ -464,7 +464,7 @@ Partial Public Class Hauptfenster
                     For Bubble_2 = 1 To DataGridView1.RowCount - 1
                         Text1 = MyDataTable(Bubble_2 - 1).Item(2).ToString
                         Text2 = MyDataTable(Bubble_2).Item(2).ToString
-                        If E_Option = True Then
+                        If Aufsteigend = True Then
                             ' String < follows the file's Option Compare setting. Under the
                             ' default Binary setting it orders by character code: capitals come
                             ' before lower-case letters, and accented letters come after z.
@@ -630,7 +630,7 @@ Partial Public Class Hauptfenster
                         Betrag1 = KetteZuBetrag(X)
                         X = MyDataTable(Bubble_2).Item(3).ToString
                         Betrag2 = KetteZuBetrag(X)
-                        If E_Option = True Then
+                        If Aufsteigend = True Then
                             ' A blank debit is compared by whatever KetteZuBetrag returns for it.
                             ' The write-back turns any zero result into a blank again.
                             If Betrag2 < Betrag1 Then
@@ -796,7 +796,7 @@ Partial Public Class Hauptfenster
                         Betrag3 = KetteZuBetrag(X)
                         X = MyDataTable(Bubble_2).Item(4).ToString
                         Betrag4 = KetteZuBetrag(X)
-                        If E_Option = True Then
+                        If Aufsteigend = True Then
                             If Betrag4 < Betrag3 Then
 
                                 Zeile1 = Val(MyDataTable(Bubble_2 - 1).Item(0).ToString)
@@ -950,7 +950,7 @@ Partial Public Class Hauptfenster
                         Saldo1 = KetteZuBetrag(X)
                         X = MyDataTable(Bubble_2).Item(5).ToString
                         Saldo2 = KetteZuBetrag(X)
-                        If E_Option = True Then
+                        If Aufsteigend = True Then
                             If Saldo2 < Saldo1 Then
 
                                 Zeile1 = Val(MyDataTable(Bubble_2 - 1).Item(0).ToString)
@@ -1101,14 +1101,14 @@ Partial Public Class Hauptfenster
             ' This pass runs after the first round of the chosen column sort. Pairs are swapped
             ' only when they are strictly out of order, so the sort is stable. With the date
             ' button set, this is an entry-number sort, so the numbers order rows with equal
-            ' dates. The direction again follows E_Option.
+            ' dates. The direction again follows Aufsteigend.
             If Durchgang = 1 Then
             If SortierenDialog.RadioButton2.Checked = True Then
                 For Bubble_1 = 1 To DataGridView1.RowCount
                     For Bubble_2 = 1 To DataGridView1.RowCount - 1
                         Zeile1 = Val(MyDataTable(Bubble_2 - 1).Item(0).ToString)
                         Zeile2 = Val(MyDataTable(Bubble_2).Item(0).ToString)
-                        If E_Option = True Then
+                        If Aufsteigend = True Then
                             If Zeile2 < Zeile1 Then
 
                                 ' Same swap as the entry-number block at the top. This time it
@@ -1288,7 +1288,7 @@ Partial Public Class Hauptfenster
                     For Bubble_2 = 1 To DataGridView1.RowCount - 1
                         Datum1 = MyDataTable(Bubble_2 - 1).Item(1).ToString
                         Datum2 = MyDataTable(Bubble_2).Item(1).ToString
-                        If E_Option = True Then
+                        If Aufsteigend = True Then
                             If Datum2 < Datum1 Then
 
                                 Zeile1 = Val(MyDataTable(Bubble_2 - 1).Item(0).ToString)

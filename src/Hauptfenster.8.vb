@@ -1,24 +1,22 @@
-Imports System.Security.Cryptography
-
 Partial Public Class Hauptfenster
     Inherits System.Windows.Forms.Form
 
     Public Sub StatistikAnzeigen()
         '###########################################################################
-        Dim StartMonatAbfragen As Integer
-        Dim EndMonatAbfragen As Integer
-        Dim VglDatum As Date
+        Dim VonNummer As Integer
+        Dim BisNummer As Integer
         Dim VonDatum As Date
         Dim BisDatum As Date
+        Dim Buchungsdatum As Date
         '###########################################################################
         Dim BtrMax(3) As Single
         Dim BtrMin(3) As Single
         Dim BtrSum(3) As Single
-        ' Daten holds the date and DatenProfi the purpose text of the row that set an extreme.
+        ' Daten holds the date and Zwecke the purpose text of the row that set an extreme.
         ' Indexes 1 to 3 belong to the minimum of debit, credit and balance, and 4 to 6 to the
         ' maximum. Index 0 is scratch for the row being tested.
         Dim Daten(6) As String
-        Dim DatenProfi(6) As String
+        Dim Zwecke(6) As String
         ' Counts the entries that enter each average. For debit and credit this excludes
         ' zeros.
         Dim AnzBtr(3) As Integer
@@ -27,7 +25,7 @@ Partial Public Class Hauptfenster
         Dim Monat As Integer
         Dim Jahr As Integer
         '###########################################################################
-        Dim [Continue](6) As Boolean
+        Dim Gefunden(6) As Boolean
         Dim TrefferNr As Integer
         Dim BtrVon As Single
         Dim BtrBis As Single
@@ -43,19 +41,19 @@ Partial Public Class Hauptfenster
             For x = 1 To 3
                 ' These sentinels are replaced by the first amount that qualifies. As a Single
                 ' the literal is held only to about seven significant digits. The display uses
-                ' the [Continue] flags, not these values, to tell whether anything was found.
+                ' the Gefunden flags, not these values, to tell whether anything was found.
                 BtrMax(x) = -999999999999
                 BtrMin(x) = 999999999999
                 BtrSum(x) = 0
                 Daten(x) = ""
-                DatenProfi(x) = ""
+                Zwecke(x) = ""
                 AnzBtr(x) = 0
             Next
             '-----------------------------------
             For BgffNr = 1 To 6
                 ' Clearing the flags makes an empty result show blank minimum and maximum
                 ' fields instead of the sentinels.
-                [Continue](BgffNr) = False
+                Gefunden(BgffNr) = False
             Next
             '-----------------------------------
             If StatistikDialog.RadioButton1.Checked Then
@@ -82,15 +80,15 @@ Partial Public Class Hauptfenster
                             If Betrag < BtrMin(BgffNr) And Betrag <> 0 Then
                                 BtrMin(BgffNr) = Betrag
                                 Daten(BgffNr) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                DatenProfi(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                [Continue](BgffNr) = True
+                                Zwecke(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                Gefunden(BgffNr) = True
                             End If
                             '-----------------------------------
                             If Betrag > BtrMax(BgffNr) And Betrag <> 0 Then
                                 BtrMax(BgffNr) = Betrag
                                 Daten(BgffNr + 3) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                DatenProfi(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                [Continue](BgffNr + 3) = True
+                                Zwecke(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                Gefunden(BgffNr + 3) = True
                             End If
                             '-----------------------------------
                             BtrSum(BgffNr) = BtrSum(BgffNr) + Betrag
@@ -103,15 +101,15 @@ Partial Public Class Hauptfenster
                         If Betrag < BtrMin(3) Then
                             BtrMin(3) = Betrag
                             Daten(3) = MyDataTable(Reihe - 1).Item(1)
-                            DatenProfi(3) = MyDataTable(Reihe - 1).Item(2)
-                            [Continue](3) = True
+                            Zwecke(3) = MyDataTable(Reihe - 1).Item(2)
+                            Gefunden(3) = True
                         End If
                         '-----------------------------------
                         If Betrag > BtrMax(3) Then
                             BtrMax(3) = Betrag
                             Daten(6) = MyDataTable(Reihe - 1).Item(1)
-                            DatenProfi(6) = MyDataTable(Reihe - 1).Item(2)
-                            [Continue](6) = True
+                            Zwecke(6) = MyDataTable(Reihe - 1).Item(2)
+                            Gefunden(6) = True
                         End If
                         '-----------------------------------
                         BtrSum(3) = BtrSum(3) + Betrag
@@ -139,15 +137,15 @@ Partial Public Class Hauptfenster
                             If Betrag < BtrMin(BgffNr) And Betrag <> 0 Then
                                 BtrMin(BgffNr) = Betrag
                                 Daten(BgffNr) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                DatenProfi(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                [Continue](BgffNr) = True
+                                Zwecke(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                Gefunden(BgffNr) = True
                             End If
                             '-----------------------------------
                             If Betrag > BtrMax(BgffNr) And Betrag <> 0 Then
                                 BtrMax(BgffNr) = Betrag
                                 Daten(BgffNr + 3) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                DatenProfi(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                [Continue](BgffNr + 3) = True
+                                Zwecke(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                Gefunden(BgffNr + 3) = True
                             End If
                             '-----------------------------------
                             BtrSum(BgffNr) = BtrSum(BgffNr) + Betrag
@@ -160,15 +158,15 @@ Partial Public Class Hauptfenster
                         If Betrag < BtrMin(3) Then
                             BtrMin(3) = Betrag
                             Daten(3) = MyDataTable(Reihe - 1).Item(1)
-                            DatenProfi(3) = MyDataTable(Reihe - 1).Item(2)
-                            [Continue](3) = True
+                            Zwecke(3) = MyDataTable(Reihe - 1).Item(2)
+                            Gefunden(3) = True
                         End If
                         '-----------------------------------
                         If Betrag > BtrMax(3) Then
                             BtrMax(3) = Betrag
                             Daten(6) = MyDataTable(Reihe - 1).Item(1)
-                            DatenProfi(6) = MyDataTable(Reihe - 1).Item(2)
-                            [Continue](6) = True
+                            Zwecke(6) = MyDataTable(Reihe - 1).Item(2)
+                            Gefunden(6) = True
                         End If
                         '-----------------------------------
                         BtrSum(3) = BtrSum(3) + Betrag
@@ -181,9 +179,9 @@ Partial Public Class Hauptfenster
             If StatistikDialog.RadioButton3.Checked And StatistikDialog.CheckBox1.Checked = True Then
                 '###########################################################################
                 For Reihe = 1 To DataGridView1.RowCount
-                    DatenProfi(0) = MyDataTable(Reihe - 1).Item(2)
+                    Zwecke(0) = MyDataTable(Reihe - 1).Item(2)
                     '-----------------------------------
-                    If StatistikDialog.TextBox1.Text = DatenProfi(0) Then
+                    If StatistikDialog.TextBox1.Text = Zwecke(0) Then
                         StatistikAnzeigeDialog.Label1.Text = "Statistik über den Verwendungszweck " & StatistikDialog.TextBox1.Text
                         '-----------------------------------
                         For BgffNr = 1 To 2
@@ -193,15 +191,15 @@ Partial Public Class Hauptfenster
                             If Betrag < BtrMin(BgffNr) And Betrag <> 0 Then
                                 BtrMin(BgffNr) = Betrag
                                 Daten(BgffNr) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                DatenProfi(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                [Continue](BgffNr) = True
+                                Zwecke(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                Gefunden(BgffNr) = True
                             End If
                             '-----------------------------------
                             If Betrag > BtrMax(BgffNr) And Betrag <> 0 Then
                                 BtrMax(BgffNr) = Betrag
                                 Daten(BgffNr + 3) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                DatenProfi(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                [Continue](BgffNr + 3) = True
+                                Zwecke(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                Gefunden(BgffNr + 3) = True
                             End If
                             '-----------------------------------
                             BtrSum(BgffNr) = BtrSum(BgffNr) + Betrag
@@ -214,15 +212,15 @@ Partial Public Class Hauptfenster
                         If Betrag < BtrMin(3) Then
                             BtrMin(3) = Betrag
                             Daten(3) = MyDataTable(Reihe - 1).Item(1)
-                            DatenProfi(3) = MyDataTable(Reihe - 1).Item(2)
-                            [Continue](3) = True
+                            Zwecke(3) = MyDataTable(Reihe - 1).Item(2)
+                            Gefunden(3) = True
                         End If
                         '-----------------------------------
                         If Betrag > BtrMax(3) Then
                             BtrMax(3) = Betrag
                             Daten(6) = MyDataTable(Reihe - 1).Item(1)
-                            DatenProfi(6) = MyDataTable(Reihe - 1).Item(2)
-                            [Continue](6) = True
+                            Zwecke(6) = MyDataTable(Reihe - 1).Item(2)
+                            Gefunden(6) = True
                         End If
                         '-----------------------------------
                         BtrSum(3) = BtrSum(3) + Betrag
@@ -235,9 +233,9 @@ Partial Public Class Hauptfenster
             If StatistikDialog.RadioButton3.Checked And StatistikDialog.CheckBox1.Checked = False Then
                 '###########################################################################
                 For Reihe = 1 To DataGridView1.RowCount
-                    DatenProfi(0) = MyDataTable(Reihe - 1).Item(2)
+                    Zwecke(0) = MyDataTable(Reihe - 1).Item(2)
                     '-----------------------------------
-                    If InStr(DatenProfi(0), StatistikDialog.TextBox1.Text) Then
+                    If InStr(Zwecke(0), StatistikDialog.TextBox1.Text) Then
                         StatistikAnzeigeDialog.Label1.Text = "Statistik über den Verwendungszweck " & StatistikDialog.TextBox1.Text
                         '-----------------------------------
                         For BgffNr = 1 To 2
@@ -247,15 +245,15 @@ Partial Public Class Hauptfenster
                             If Betrag < BtrMin(BgffNr) And Betrag <> 0 Then
                                 BtrMin(BgffNr) = Betrag
                                 Daten(BgffNr) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                DatenProfi(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                [Continue](BgffNr) = True
+                                Zwecke(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                Gefunden(BgffNr) = True
                             End If
                             '-----------------------------------
                             If Betrag > BtrMax(BgffNr) And Betrag <> 0 Then
                                 BtrMax(BgffNr) = Betrag
                                 Daten(BgffNr + 3) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                DatenProfi(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                [Continue](BgffNr + 3) = True
+                                Zwecke(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                Gefunden(BgffNr + 3) = True
                             End If
                             '-----------------------------------
                             BtrSum(BgffNr) = BtrSum(BgffNr) + Betrag
@@ -268,15 +266,15 @@ Partial Public Class Hauptfenster
                         If Betrag < BtrMin(3) Then
                             BtrMin(3) = Betrag
                             Daten(3) = MyDataTable(Reihe - 1).Item(1)
-                            DatenProfi(3) = MyDataTable(Reihe - 1).Item(2)
-                            [Continue](3) = True
+                            Zwecke(3) = MyDataTable(Reihe - 1).Item(2)
+                            Gefunden(3) = True
                         End If
                         '-----------------------------------
                         If Betrag > BtrMax(3) Then
                             BtrMax(3) = Betrag
                             Daten(6) = MyDataTable(Reihe - 1).Item(1)
-                            DatenProfi(6) = MyDataTable(Reihe - 1).Item(2)
-                            [Continue](6) = True
+                            Zwecke(6) = MyDataTable(Reihe - 1).Item(2)
+                            Gefunden(6) = True
                         End If
                         '-----------------------------------
                         BtrSum(3) = BtrSum(3) + Betrag
@@ -301,15 +299,15 @@ Partial Public Class Hauptfenster
                         If Betrag < BtrMin(BgffNr) And Betrag <> 0 Then
                             BtrMin(BgffNr) = Betrag
                             Daten(BgffNr) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                            DatenProfi(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                            [Continue](BgffNr) = True
+                            Zwecke(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                            Gefunden(BgffNr) = True
                         End If
                         '-----------------------------------
                         If Betrag > BtrMax(BgffNr) And Betrag <> 0 Then
                             BtrMax(BgffNr) = Betrag
                             Daten(BgffNr + 3) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                            DatenProfi(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                            [Continue](BgffNr + 3) = True
+                            Zwecke(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                            Gefunden(BgffNr + 3) = True
                         End If
                         '-----------------------------------
                         BtrSum(BgffNr) = BtrSum(BgffNr) + Betrag
@@ -322,15 +320,15 @@ Partial Public Class Hauptfenster
                     If Betrag < BtrMin(3) Then
                         BtrMin(3) = Betrag
                         Daten(3) = MyDataTable(Reihe - 1).Item(1)
-                        DatenProfi(3) = MyDataTable(Reihe - 1).Item(2)
-                        [Continue](3) = True
+                        Zwecke(3) = MyDataTable(Reihe - 1).Item(2)
+                        Gefunden(3) = True
                     End If
                     '-----------------------------------
                     If Betrag > BtrMax(3) Then
                         BtrMax(3) = Betrag
                         Daten(6) = MyDataTable(Reihe - 1).Item(1)
-                        DatenProfi(6) = MyDataTable(Reihe - 1).Item(2)
-                        [Continue](6) = True
+                        Zwecke(6) = MyDataTable(Reihe - 1).Item(2)
+                        Gefunden(6) = True
                     End If
                     '-----------------------------------
                     BtrSum(3) = BtrSum(3) + Betrag
@@ -354,15 +352,15 @@ Partial Public Class Hauptfenster
                             If Betrag < BtrMin(BgffNr) And Betrag <> 0 Then
                                 BtrMin(BgffNr) = Betrag
                                 Daten(BgffNr) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                DatenProfi(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                [Continue](BgffNr) = True
+                                Zwecke(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                Gefunden(BgffNr) = True
                             End If
                             '-----------------------------------
                             If Betrag > BtrMax(BgffNr) And Betrag <> 0 Then
                                 BtrMax(BgffNr) = Betrag
                                 Daten(BgffNr + 3) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                DatenProfi(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                [Continue](BgffNr + 3) = True
+                                Zwecke(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                Gefunden(BgffNr + 3) = True
                             End If
                             '-----------------------------------
                             BtrSum(BgffNr) = BtrSum(BgffNr) + Betrag
@@ -375,15 +373,15 @@ Partial Public Class Hauptfenster
                         If Betrag < BtrMin(3) Then
                             BtrMin(3) = Betrag
                             Daten(3) = MyDataTable(Reihe - 1).Item(1)
-                            DatenProfi(3) = MyDataTable(Reihe - 1).Item(2)
-                            [Continue](3) = True
+                            Zwecke(3) = MyDataTable(Reihe - 1).Item(2)
+                            Gefunden(3) = True
                         End If
                         '-----------------------------------
                         If Betrag > BtrMax(3) Then
                             BtrMax(3) = Betrag
                             Daten(6) = MyDataTable(Reihe - 1).Item(1)
-                            DatenProfi(6) = MyDataTable(Reihe - 1).Item(2)
-                            [Continue](6) = True
+                            Zwecke(6) = MyDataTable(Reihe - 1).Item(2)
+                            Gefunden(6) = True
                         End If
                         '-----------------------------------
                         BtrSum(3) = BtrSum(3) + Betrag
@@ -396,17 +394,15 @@ Partial Public Class Hauptfenster
             If StatistikDialog.RadioButton6.Checked Then
                 '###########################################################################
                 If ErweiterteStatistikDialog.RadioButton1.Checked Then                              'Für ID-Nummer
-                    ' Despite the names, these hold the bounds for the ID in the first column,
-                    ' not months.
-                    StartMonatAbfragen = Convert.ToInt32(ErweiterteStatistikDialog.NumericUpDown1.Value)
-                    EndMonatAbfragen = Convert.ToInt32(ErweiterteStatistikDialog.NumericUpDown2.Value)
+                    VonNummer = Convert.ToInt32(ErweiterteStatistikDialog.NumericUpDown1.Value)
+                    BisNummer = Convert.ToInt32(ErweiterteStatistikDialog.NumericUpDown2.Value)
                     '-----------------------------------
                     For Reihe = 1 To DataGridView1.RowCount
                         ' Val reads the leading number of the ID text. Text without digits
                         ' yields 0.
                         TrefferNr = Val(MyDataTable(Reihe - 1)(0).ToString)
                         '-----------------------------------
-                        If (TrefferNr >= StartMonatAbfragen And EndMonatAbfragen < StartMonatAbfragen) Or (TrefferNr >= StartMonatAbfragen And TrefferNr <= EndMonatAbfragen) Then
+                        If (TrefferNr >= VonNummer And BisNummer < VonNummer) Or (TrefferNr >= VonNummer And TrefferNr <= BisNummer) Then
                             StatistikAnzeigeDialog.Label1.Text = "Statistik mit freier Eingabe der Suchbegriffe"
 
                             For BgffNr = 1 To 2
@@ -416,15 +412,15 @@ Partial Public Class Hauptfenster
                                 If Betrag < BtrMin(BgffNr) And Betrag <> 0 Then
                                     BtrMin(BgffNr) = Betrag
                                     Daten(BgffNr) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                    DatenProfi(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                    [Continue](BgffNr) = True
+                                    Zwecke(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                    Gefunden(BgffNr) = True
                                 End If
                                 '-----------------------------------
                                 If Betrag > BtrMax(BgffNr) And Betrag <> 0 Then
                                     BtrMax(BgffNr) = Betrag
                                     Daten(BgffNr + 3) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                    DatenProfi(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                    [Continue](BgffNr + 3) = True
+                                    Zwecke(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                    Gefunden(BgffNr + 3) = True
                                 End If
                                 '-----------------------------------
                                 BtrSum(BgffNr) = BtrSum(BgffNr) + Betrag
@@ -437,15 +433,15 @@ Partial Public Class Hauptfenster
                             If Betrag < BtrMin(3) Then
                                 BtrMin(3) = Betrag
                                 Daten(3) = MyDataTable(Reihe - 1).Item(1)
-                                DatenProfi(3) = MyDataTable(Reihe - 1).Item(2)
-                                [Continue](3) = True
+                                Zwecke(3) = MyDataTable(Reihe - 1).Item(2)
+                                Gefunden(3) = True
                             End If
                             '-----------------------------------
                             If Betrag > BtrMax(3) Then
                                 BtrMax(3) = Betrag
                                 Daten(6) = MyDataTable(Reihe - 1).Item(1)
-                                DatenProfi(6) = MyDataTable(Reihe - 1).Item(2)
-                                [Continue](6) = True
+                                Zwecke(6) = MyDataTable(Reihe - 1).Item(2)
+                                Gefunden(6) = True
                             End If
                             '-----------------------------------
                             BtrSum(3) = BtrSum(3) + Betrag
@@ -455,17 +451,15 @@ Partial Public Class Hauptfenster
                 End If
                 '-----------------------------------
                 If ErweiterteStatistikDialog.RadioButton2.Checked Then                              'Für Datum
-                    ' VglDatum is the lower and VonDatum the upper bound of the date range.
-                    ' BisDatum receives each row's date.
-                    VglDatum = ErweiterteStatistikDialog.DateTimePicker1.Value
-                    VonDatum = ErweiterteStatistikDialog.DateTimePicker2.Value
+                    VonDatum = ErweiterteStatistikDialog.DateTimePicker1.Value
+                    BisDatum = ErweiterteStatistikDialog.DateTimePicker2.Value
                     '-----------------------------------
                     For Reihe = 1 To DataGridView1.RowCount
                         ' The date text is converted to Date using the current culture's date
                         ' format. Text that does not parse throws here.
-                        BisDatum = MyDataTable(Reihe - 1)(1).ToString
+                        Buchungsdatum = MyDataTable(Reihe - 1)(1).ToString
                         '-----------------------------------
-                        If (BisDatum >= VglDatum And VonDatum < VglDatum) Or (BisDatum >= VglDatum And BisDatum <= VonDatum) Then
+                        If (Buchungsdatum >= VonDatum And BisDatum < VonDatum) Or (Buchungsdatum >= VonDatum And Buchungsdatum <= BisDatum) Then
                             StatistikAnzeigeDialog.Label1.Text = "Statistik mit freier Eingabe der Suchbegriffe"
 
                             For BgffNr = 1 To 2
@@ -475,15 +469,15 @@ Partial Public Class Hauptfenster
                                 If Betrag < BtrMin(BgffNr) And Betrag <> 0 Then
                                     BtrMin(BgffNr) = Betrag
                                     Daten(BgffNr) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                    DatenProfi(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                    [Continue](BgffNr) = True
+                                    Zwecke(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                    Gefunden(BgffNr) = True
                                 End If
                                 '-----------------------------------
                                 If Betrag > BtrMax(BgffNr) And Betrag <> 0 Then
                                     BtrMax(BgffNr) = Betrag
                                     Daten(BgffNr + 3) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                    DatenProfi(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                    [Continue](BgffNr + 3) = True
+                                    Zwecke(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                    Gefunden(BgffNr + 3) = True
                                 End If
                                 '-----------------------------------
                                 BtrSum(BgffNr) = BtrSum(BgffNr) + Betrag
@@ -496,15 +490,15 @@ Partial Public Class Hauptfenster
                             If Betrag < BtrMin(3) Then
                                 BtrMin(3) = Betrag
                                 Daten(3) = MyDataTable(Reihe - 1).Item(1)
-                                DatenProfi(3) = MyDataTable(Reihe - 1).Item(2)
-                                [Continue](3) = True
+                                Zwecke(3) = MyDataTable(Reihe - 1).Item(2)
+                                Gefunden(3) = True
                             End If
                             '-----------------------------------
                             If Betrag > BtrMax(3) Then
                                 BtrMax(3) = Betrag
                                 Daten(6) = MyDataTable(Reihe - 1).Item(1)
-                                DatenProfi(6) = MyDataTable(Reihe - 1).Item(2)
-                                [Continue](6) = True
+                                Zwecke(6) = MyDataTable(Reihe - 1).Item(2)
+                                Gefunden(6) = True
                             End If
                             '-----------------------------------
                             BtrSum(3) = BtrSum(3) + Betrag
@@ -515,30 +509,30 @@ Partial Public Class Hauptfenster
                 '-----------------------------------
                 If ErweiterteStatistikDialog.RadioButton3.Checked Then                              'Für Suchbegriff
                     Dim SuchBegriffRaw As String = ErweiterteStatistikDialog.TextBox1.Text
-                    Dim RichtigeSuche As Byte
+                    Dim Suchart As Byte
                     Dim SuchpunktPos As Integer
                     Dim InString As String
                     '-----------------------------------
                     ' A "*" inside the term is no wildcard; such a term is compared as it stands.
                     If Strings.Left(SuchBegriffRaw, 1) <> "*" And Strings.Right(SuchBegriffRaw, 1) <> "*" Then
-                        RichtigeSuche = 0
+                        Suchart = 0
                         SuchBegriff = SuchBegriffRaw                                                'Gleicher Suchbegriff
                     End If
                     '-----------------------------------
                     If Strings.Right(SuchBegriffRaw, 1) = "*" Then
-                        RichtigeSuche = 1
+                        Suchart = 1
                         SuchBegriff = Mid(SuchBegriffRaw, 1, Len(SuchBegriffRaw) - 1)               'beginnt mit Suchbegriff
                     End If
                     '-----------------------------------
                     If Mid(SuchBegriffRaw, 1, 1) = "*" Then
-                        RichtigeSuche = 2
+                        Suchart = 2
                         ' A Mid length running past the end stops at the last character, so
                         ' "*Miete" becomes "Miete".
                         SuchBegriff = Mid(SuchBegriffRaw, 2, Len(SuchBegriffRaw))                   'endet mit Suchbegriff
                     End If
                     '-----------------------------------
                     If Strings.Right(SuchBegriffRaw, 1) = "*" And Mid(SuchBegriffRaw, 1, 1) = "*" Then
-                        RichtigeSuche = 3
+                        Suchart = 3
                         ' This check runs last so that a term with '*' at both ends overrides
                         ' what the two checks above set. For the single input "*", Len - 2 is
                         ' -1 and Mid would throw on a negative length. Math.Max keeps that
@@ -551,15 +545,15 @@ Partial Public Class Hauptfenster
                         ' Index 0 is the per-row match flag for the search-term mode. It has
                         ' to be cleared for each row, or a match on the previous row would
                         ' carry over.
-                        [Continue](0) = False
+                        Gefunden(0) = False
                         '-----------------------------------
-                        Select Case RichtigeSuche
+                        Select Case Suchart
                             Case 0
-                                If InString = SuchBegriff Then [Continue](0) = True                 'Gleicher Suchbegriff
+                                If InString = SuchBegriff Then Gefunden(0) = True                 'Gleicher Suchbegriff
                             Case 1
                                 ' Only position 1 counts as starting with the term. A later
                                 ' occurrence gives a larger position.
-                                If InStr(InString, SuchBegriff) = 1 Then [Continue](0) = True       'beginnt mit Suchbegriff
+                                If InStr(InString, SuchBegriff) = 1 Then Gefunden(0) = True       'beginnt mit Suchbegriff
                             Case 2
                                 SuchpunktPos = InStrRev(InString, SuchBegriff)
                                 If SuchpunktPos <> 0 Then
@@ -567,7 +561,7 @@ Partial Public Class Hauptfenster
                                     ' occurrence of the term to the end equals the term, that
                                     ' is, when that occurrence runs to the last character.
                                     If Mid(InString, SuchpunktPos, Len(InString) - SuchpunktPos + 1) = SuchBegriff Then
-                                        [Continue](0) = True                                        'endet mit Suchbegriff
+                                        Gefunden(0) = True                                        'endet mit Suchbegriff
                                     End If
                                 End If
                             Case 3
@@ -577,11 +571,11 @@ Partial Public Class Hauptfenster
                                     ' purpose text. So "*" alone selects every row that has a
                                     ' purpose text, while an empty purpose text returns 0 and
                                     ' stays out.
-                                    [Continue](0) = True                                            'enthält Suchbegriff
+                                    Gefunden(0) = True                                            'enthält Suchbegriff
                                 End If
                         End Select
                         '-----------------------------------
-                        If [Continue](0) = True Then
+                        If Gefunden(0) = True Then
                             StatistikAnzeigeDialog.Label1.Text = "Statistik mit freier Eingabe der Suchbegriffe"
                             '-----------------------------------
                             For BgffNr = 1 To 2
@@ -591,15 +585,15 @@ Partial Public Class Hauptfenster
                                 If Betrag < BtrMin(BgffNr) And Betrag <> 0 Then
                                     BtrMin(BgffNr) = Betrag
                                     Daten(BgffNr) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                    DatenProfi(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                    [Continue](BgffNr) = True
+                                    Zwecke(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                    Gefunden(BgffNr) = True
                                 End If
                                 '-----------------------------------
                                 If Betrag > BtrMax(BgffNr) And Betrag <> 0 Then
                                     BtrMax(BgffNr) = Betrag
                                     Daten(BgffNr + 3) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                    DatenProfi(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                    [Continue](BgffNr + 3) = True
+                                    Zwecke(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                    Gefunden(BgffNr + 3) = True
                                 End If
                                 '-----------------------------------
                                 BtrSum(BgffNr) = BtrSum(BgffNr) + Betrag
@@ -612,15 +606,15 @@ Partial Public Class Hauptfenster
                             If Betrag < BtrMin(3) Then
                                 BtrMin(3) = Betrag
                                 Daten(3) = MyDataTable(Reihe - 1).Item(1)
-                                DatenProfi(3) = MyDataTable(Reihe - 1).Item(2)
-                                [Continue](3) = True
+                                Zwecke(3) = MyDataTable(Reihe - 1).Item(2)
+                                Gefunden(3) = True
                             End If
                             '-----------------------------------
                             If Betrag > BtrMax(3) Then
                                 BtrMax(3) = Betrag
                                 Daten(6) = MyDataTable(Reihe - 1).Item(1)
-                                DatenProfi(6) = MyDataTable(Reihe - 1).Item(2)
-                                [Continue](6) = True
+                                Zwecke(6) = MyDataTable(Reihe - 1).Item(2)
+                                Gefunden(6) = True
                             End If
                             '-----------------------------------
                             BtrSum(3) = BtrSum(3) + Betrag
@@ -649,15 +643,15 @@ Partial Public Class Hauptfenster
                                 If Betrag < BtrMin(BgffNr) And Betrag <> 0 Then
                                     BtrMin(BgffNr) = Betrag
                                     Daten(BgffNr) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                    DatenProfi(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                    [Continue](BgffNr) = True
+                                    Zwecke(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                    Gefunden(BgffNr) = True
                                 End If
                                 '-----------------------------------
                                 If Betrag > BtrMax(BgffNr) And Betrag <> 0 Then
                                     BtrMax(BgffNr) = Betrag
                                     Daten(BgffNr + 3) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                    DatenProfi(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                    [Continue](BgffNr + 3) = True
+                                    Zwecke(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                    Gefunden(BgffNr + 3) = True
                                 End If
                                 '-----------------------------------
                                 BtrSum(BgffNr) = BtrSum(BgffNr) + Betrag
@@ -670,15 +664,15 @@ Partial Public Class Hauptfenster
                             If Betrag < BtrMin(3) Then
                                 BtrMin(3) = Betrag
                                 Daten(3) = MyDataTable(Reihe - 1).Item(1)
-                                DatenProfi(3) = MyDataTable(Reihe - 1).Item(2)
-                                [Continue](3) = True
+                                Zwecke(3) = MyDataTable(Reihe - 1).Item(2)
+                                Gefunden(3) = True
                             End If
                             '-----------------------------------
                             If Betrag > BtrMax(3) Then
                                 BtrMax(3) = Betrag
                                 Daten(6) = MyDataTable(Reihe - 1).Item(1)
-                                DatenProfi(6) = MyDataTable(Reihe - 1).Item(2)
-                                [Continue](6) = True
+                                Zwecke(6) = MyDataTable(Reihe - 1).Item(2)
+                                Gefunden(6) = True
                             End If
                             '-----------------------------------
                             BtrSum(3) = BtrSum(3) + Betrag
@@ -707,15 +701,15 @@ Partial Public Class Hauptfenster
                                 If Betrag < BtrMin(BgffNr) And Betrag <> 0 Then
                                     BtrMin(BgffNr) = Betrag
                                     Daten(BgffNr) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                    DatenProfi(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                    [Continue](BgffNr) = True
+                                    Zwecke(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                    Gefunden(BgffNr) = True
                                 End If
                                 '-----------------------------------
                                 If Betrag > BtrMax(BgffNr) And Betrag <> 0 Then
                                     BtrMax(BgffNr) = Betrag
                                     Daten(BgffNr + 3) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                    DatenProfi(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                    [Continue](BgffNr + 3) = True
+                                    Zwecke(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                    Gefunden(BgffNr + 3) = True
                                 End If
                                 '-----------------------------------
                                 BtrSum(BgffNr) = BtrSum(BgffNr) + Betrag
@@ -728,15 +722,15 @@ Partial Public Class Hauptfenster
                             If Betrag < BtrMin(3) Then
                                 BtrMin(3) = Betrag
                                 Daten(3) = MyDataTable(Reihe - 1).Item(1)
-                                DatenProfi(3) = MyDataTable(Reihe - 1).Item(2)
-                                [Continue](3) = True
+                                Zwecke(3) = MyDataTable(Reihe - 1).Item(2)
+                                Gefunden(3) = True
                             End If
                             '-----------------------------------
                             If Betrag > BtrMax(3) Then
                                 BtrMax(3) = Betrag
                                 Daten(6) = MyDataTable(Reihe - 1).Item(1)
-                                DatenProfi(6) = MyDataTable(Reihe - 1).Item(2)
-                                [Continue](6) = True
+                                Zwecke(6) = MyDataTable(Reihe - 1).Item(2)
+                                Gefunden(6) = True
                             End If
                             '-----------------------------------
                             BtrSum(3) = BtrSum(3) + Betrag
@@ -765,15 +759,15 @@ Partial Public Class Hauptfenster
                                 If Betrag < BtrMin(BgffNr) And Betrag <> 0 Then
                                     BtrMin(BgffNr) = Betrag
                                     Daten(BgffNr) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                    DatenProfi(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                    [Continue](BgffNr) = True
+                                    Zwecke(BgffNr) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                    Gefunden(BgffNr) = True
                                 End If
                                 '-----------------------------------
                                 If Betrag > BtrMax(BgffNr) And Betrag <> 0 Then
                                     BtrMax(BgffNr) = Betrag
                                     Daten(BgffNr + 3) = MyDataTable(Reihe - 1).Item(1)          'Datum
-                                    DatenProfi(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
-                                    [Continue](BgffNr + 3) = True
+                                    Zwecke(BgffNr + 3) = MyDataTable(Reihe - 1).Item(2)     'VerwZweck
+                                    Gefunden(BgffNr + 3) = True
                                 End If
                                 '-----------------------------------
                                 BtrSum(BgffNr) = BtrSum(BgffNr) + Betrag
@@ -786,15 +780,15 @@ Partial Public Class Hauptfenster
                             If Betrag < BtrMin(3) Then
                                 BtrMin(3) = Betrag
                                 Daten(3) = MyDataTable(Reihe - 1).Item(1)
-                                DatenProfi(3) = MyDataTable(Reihe - 1).Item(2)
-                                [Continue](3) = True
+                                Zwecke(3) = MyDataTable(Reihe - 1).Item(2)
+                                Gefunden(3) = True
                             End If
                             '-----------------------------------
                             If Betrag > BtrMax(3) Then
                                 BtrMax(3) = Betrag
                                 Daten(6) = MyDataTable(Reihe - 1).Item(1)
-                                DatenProfi(6) = MyDataTable(Reihe - 1).Item(2)
-                                [Continue](6) = True
+                                Zwecke(6) = MyDataTable(Reihe - 1).Item(2)
+                                Gefunden(6) = True
                             End If
                             '-----------------------------------
                             BtrSum(3) = BtrSum(3) + Betrag
@@ -805,9 +799,9 @@ Partial Public Class Hauptfenster
                 '###########################################################################
             End If
             '-----------------------------------
-            If [Continue](1) = True Then
+            If Gefunden(1) = True Then
                 StatistikAnzeigeDialog.Label5.Text = Daten(1)
-                StatistikAnzeigeDialog.Label6.Text = DatenProfi(1)
+                StatistikAnzeigeDialog.Label6.Text = Zwecke(1)
                 ' "Currency" formats with the current culture's currency symbol and decimals.
                 StatistikAnzeigeDialog.Label7.Text = Format(BtrMin(1), "Currency")
             Else
@@ -816,9 +810,9 @@ Partial Public Class Hauptfenster
                 StatistikAnzeigeDialog.Label7.Text = ""
             End If
             '-----------------------------------
-            If [Continue](4) = True Then
+            If Gefunden(4) = True Then
                 StatistikAnzeigeDialog.Label10.Text = Daten(4)
-                StatistikAnzeigeDialog.Label9.Text = DatenProfi(4)
+                StatistikAnzeigeDialog.Label9.Text = Zwecke(4)
                 StatistikAnzeigeDialog.Label8.Text = Format(BtrMax(1), "Currency")
             Else
                 StatistikAnzeigeDialog.Label10.Text = ""
@@ -835,9 +829,9 @@ Partial Public Class Hauptfenster
             End If
             StatistikAnzeigeDialog.Label14.Text = Format(BtrSum(1), "Currency")
             '-----------------------------------
-            If [Continue](2) = True Then
+            If Gefunden(2) = True Then
                 StatistikAnzeigeDialog.Label27.Text = Daten(2)
-                StatistikAnzeigeDialog.Label26.Text = DatenProfi(2)
+                StatistikAnzeigeDialog.Label26.Text = Zwecke(2)
                 StatistikAnzeigeDialog.Label25.Text = Format(BtrMin(2), "Currency")
             Else
                 StatistikAnzeigeDialog.Label27.Text = ""
@@ -845,9 +839,9 @@ Partial Public Class Hauptfenster
                 StatistikAnzeigeDialog.Label25.Text = ""
             End If
             '-----------------------------------
-            If [Continue](5) = True Then
+            If Gefunden(5) = True Then
                 StatistikAnzeigeDialog.Label23.Text = Daten(5)
-                StatistikAnzeigeDialog.Label22.Text = DatenProfi(5)
+                StatistikAnzeigeDialog.Label22.Text = Zwecke(5)
                 StatistikAnzeigeDialog.Label21.Text = Format(BtrMax(2), "Currency")
             Else
                 StatistikAnzeigeDialog.Label23.Text = ""
@@ -862,9 +856,9 @@ Partial Public Class Hauptfenster
             End If
             StatistikAnzeigeDialog.Label17.Text = Format(BtrSum(2), "Currency")
             '-----------------------------------
-            If [Continue](3) = True Then
+            If Gefunden(3) = True Then
                 StatistikAnzeigeDialog.Label39.Text = Daten(3)
-                StatistikAnzeigeDialog.Label38.Text = DatenProfi(3)
+                StatistikAnzeigeDialog.Label38.Text = Zwecke(3)
                 StatistikAnzeigeDialog.Label37.Text = Format(BtrMin(3), "Currency")
             Else
                 StatistikAnzeigeDialog.Label39.Text = ""
@@ -872,9 +866,9 @@ Partial Public Class Hauptfenster
                 StatistikAnzeigeDialog.Label37.Text = ""
             End If
             '-----------------------------------
-            If [Continue](6) = True Then
+            If Gefunden(6) = True Then
                 StatistikAnzeigeDialog.Label35.Text = Daten(6)
-                StatistikAnzeigeDialog.Label34.Text = DatenProfi(6)
+                StatistikAnzeigeDialog.Label34.Text = Zwecke(6)
                 StatistikAnzeigeDialog.Label33.Text = Format(BtrMax(3), "Currency")
             Else
                 StatistikAnzeigeDialog.Label35.Text = ""
