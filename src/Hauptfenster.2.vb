@@ -1,6 +1,4 @@
-Imports System.IO
 Imports System.Drawing.Printing
-Imports System.Security.Permissions
 
 Imports KontoManager.Kalfunk
 Imports KontoManager.Konten
@@ -135,7 +133,7 @@ Partial Public Class Hauptfenster
         ToolStripStatusLabel4.Text = DateiKürzel(KontenDatei)
     End Sub
 
-    Private Sub HilfeToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HilfeAnzeigenToolStripMenuItem.Click
+    Private Sub HilfeAnzeigenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HilfeAnzeigenToolStripMenuItem.Click
         HilfeDialog.ShowDialog()
     End Sub
 
@@ -450,7 +448,7 @@ Partial Public Class Hauptfenster
     Public Sub Drucken()
         DruckenDialog.ShowDialog()
         If DruckenDialog.DialogResult = Windows.Forms.DialogResult.OK Then
-            Using DruckenDialog1 As New System.Windows.Forms.PrintPreviewDialog()
+            Using Vorschau As New System.Windows.Forms.PrintPreviewDialog()
 
                 ' Der Einfachheit halber Querformat aus.
                 PrintDocument1.DefaultPageSettings.Landscape = False
@@ -460,8 +458,8 @@ Partial Public Class Hauptfenster
                 ' yet, so the one left by an earlier preview is removed.
                 PrintDocument1.PrintController = Nothing
                 ' Das PrintDocument muss gesetzt werden.
-                DruckenDialog1.Document = PrintDocument1
-                DruckenDialog1.ShowDialog()
+                Vorschau.Document = PrintDocument1
+                Vorschau.ShowDialog()
             End Using
         End If
 

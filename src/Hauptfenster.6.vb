@@ -5,11 +5,11 @@ Partial Public Class Hauptfenster
 
     Private Sub MarkierungenLöschenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarkierungenLöschenToolStripMenuItem.Click
 
-        Dim MSGBX As Integer
+        Dim Antwort As Integer
 
-        MSGBX = MsgBox("Möchten Sie die markierten Zeilen wirklich löschen?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo)
-        ' 6 is the value of MsgBoxResult.Yes. Any other answer deletes nothing.
-        If MSGBX = 6 Then
+        Antwort = MsgBox("Möchten Sie die markierten Zeilen wirklich löschen?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo)
+        ' Any other answer than Yes deletes nothing.
+        If Antwort = MsgBoxResult.Yes Then
 
             Dim MaxCount As Integer
             Dim Zähler As Integer
@@ -115,18 +115,18 @@ Partial Public Class Hauptfenster
 
             Dim ErsteLeerzeile As Integer
             Dim Laufende_Nummer As Integer
-            Dim ZzZ As Integer
+            Dim ZeilenZähler As Integer
 
             ErsteLeerzeile = DataGridView1.RowCount
             Laufende_Nummer = NummerierungsDialog.NumericUpDown1.Value
 
             ' Numbers the rows one after another from the value chosen in the dialog. Past 65535
             ' every further row gets 65535. Example: a start of 65534 gives 65534, 65535, 65535.
-            For ZzZ = 1 To ErsteLeerzeile
-                MyDataTable(ZzZ - 1).Item(0) = Laufende_Nummer
+            For ZeilenZähler = 1 To ErsteLeerzeile
+                MyDataTable(ZeilenZähler - 1).Item(0) = Laufende_Nummer
                 Laufende_Nummer += 1
                 If Laufende_Nummer > 65535 Then Laufende_Nummer = 65535
-            Next ZzZ
+            Next ZeilenZähler
             Geändert = True
 
         End If
@@ -175,15 +175,15 @@ Partial Public Class Hauptfenster
         If DataGridView1.RowCount = 0 Then Exit Sub
 
         Dim InhaltNummer As Integer
-        Dim MSGBX As Integer
+        Dim Antwort As Integer
 
         ' The index of the current row. Its text, which the number used to be read from, reads
         ' differently under Mono.
         InhaltNummer = DataGridView1.CurrentRow.Index
 
         ' The index is zero-based, so the user is shown index + 1.
-        MSGBX = MsgBox("Möchten Sie Zeile " & InhaltNummer + 1 & " wirklich löschen?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo)
-        If MSGBX = 6 Then MyDataTable.Rows.RemoveAt(InhaltNummer)
+        Antwort = MsgBox("Möchten Sie Zeile " & InhaltNummer + 1 & " wirklich löschen?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo)
+        If Antwort = MsgBoxResult.Yes Then MyDataTable.Rows.RemoveAt(InhaltNummer)
 
         ' Recalculates even when the deletion was declined.
         SaldenNeuBerechnen()
@@ -252,7 +252,7 @@ Partial Public Class Hauptfenster
         Ini.Pfad = My.Application.Info.DirectoryPath & "\Konten\" & Benutzer & "\Optionen.opt"
 
         Dim Anzahl As Integer
-        Dim Zeilenende As Integer
+        Dim Kommastelle As Integer
 
         Dim ZeilenZähler As Integer
         Anzahl = Val(Ini.WertLesen("Optionen", "Max", "", 1024))
@@ -264,8 +264,8 @@ Partial Public Class Hauptfenster
             Kette = Ini.WertLesen("Option" & ZeilenZähler, "Betrag", "", 1024)
             ' Val only accepts a dot as decimal separator, so the first comma is turned into a
             ' dot. Example: "12,50" becomes "12.50", which gives 12.5.
-            Zeilenende = InStr(Kette, ",")
-            If Zeilenende <> 0 Then Mid(Kette, Zeilenende, 1) = "."
+            Kommastelle = InStr(Kette, ",")
+            If Kommastelle <> 0 Then Mid(Kette, Kommastelle, 1) = "."
             OptionenDialog.ListView1.Items.Item(OptionenDialog.ListView1.Items.Count - 1).SubItems.Add(Format(Val(Kette), "Currency"))
 
         Next ZeilenZähler
@@ -290,15 +290,15 @@ Partial Public Class Hauptfenster
 
         Dim Wert As String
         Wert = Ini.WertLesen("Optionen", "Kreditlimit", "", 1024)
-        Zeilenende = InStr(Wert, ",")
-        If Zeilenende <> 0 Then Mid(Wert, Zeilenende, 1) = "."
+        Kommastelle = InStr(Wert, ",")
+        If Kommastelle <> 0 Then Mid(Wert, Kommastelle, 1) = "."
         ' NumericUpDown throws if the value lies outside its Minimum and Maximum.
         OptionenDialog.NumericUpDown1.Value = Val(Wert)
 
         Dim Betrag As String
         Betrag = Ini.WertLesen("Optionen", "Mindestguthaben", "", 1024)
-        Zeilenende = InStr(Betrag, ",")
-        If Zeilenende <> 0 Then Mid(Betrag, Zeilenende, 1) = "."
+        Kommastelle = InStr(Betrag, ",")
+        If Kommastelle <> 0 Then Mid(Betrag, Kommastelle, 1) = "."
         OptionenDialog.NumericUpDown2.Value = Val(Betrag)
 
     End Sub
@@ -309,10 +309,7 @@ Partial Public Class Hauptfenster
     ''' </summary>
     Sub OptionenSpeichern()
 
-        Dim Kette As String
-
-        Kette = My.Application.Info.DirectoryPath & "\Konten\" & Benutzer & "\Optionen.opt"
-        Ini.Pfad = Kette
+        Ini.Pfad = My.Application.Info.DirectoryPath & "\Konten\" & Benutzer & "\Optionen.opt"
         Ini.WertSchreiben("Optionen", "Max", OptionenDialog.ListView1.Items.Count)
 
         Dim Betrag As Single
@@ -379,8 +376,8 @@ Partial Public Class Hauptfenster
     ''' </summary>
     Sub AutoVervollständigen(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim LänerObserver As String
-        LänerObserver = Mid(sender.ToString, 63, Len(sender.ToString))
+        Dim Eingabe As String
+        Eingabe = Mid(sender.ToString, 63, Len(sender.ToString))
 
         Dim ZeilenZähler As Integer
         Dim Inhalt As String
@@ -388,14 +385,14 @@ Partial Public Class Hauptfenster
 
         For ZeilenZähler = 1 To OptionenDialog.ListView1.Items.Count
 
-            If OptionenDialog.ListView1.Items.Item(ZeilenZähler - 1).SubItems(1).Text = LänerObserver Then
+            If OptionenDialog.ListView1.Items.Item(ZeilenZähler - 1).SubItems(1).Text = Eingabe Then
 
                 Inhalt = OptionenDialog.ListView1.Items.Item(ZeilenZähler - 1).Text
 
                 Select Case Inhalt
                     Case "Kürzel"
 
-                        MyDataTable(ZeilenNummer).Item(2) = LänerObserver ' Bezeichnung eintragen aus Kürzel
+                        MyDataTable(ZeilenNummer).Item(2) = Eingabe ' Bezeichnung eintragen aus Kürzel
 
                         Betrag = KetteZuBetrag(OptionenDialog.ListView1.Items.Item(ZeilenZähler - 1).SubItems(2).Text)
                         ' For Kürzel the sign decides the column. Negative goes to debit as a
@@ -407,7 +404,7 @@ Partial Public Class Hauptfenster
 
                     Case "Dauerauftrag", "Lastschrift"
 
-                        MyDataTable(ZeilenNummer).Item(2) = LänerObserver ' Bezeichnung eintragen aus Kürzel
+                        MyDataTable(ZeilenNummer).Item(2) = Eingabe ' Bezeichnung eintragen aus Kürzel
 
                         Betrag = KetteZuBetrag(OptionenDialog.ListView1.Items.Item(ZeilenZähler - 1).SubItems(2).Text)
                         ' Standing orders and direct debits always go to debit, whatever the sign.
@@ -415,14 +412,14 @@ Partial Public Class Hauptfenster
 
                     Case "Gutschrift"
 
-                        MyDataTable(ZeilenNummer).Item(2) = LänerObserver ' Bezeichnung eintragen aus Kürzel
+                        MyDataTable(ZeilenNummer).Item(2) = Eingabe ' Bezeichnung eintragen aus Kürzel
 
                         Betrag = KetteZuBetrag(OptionenDialog.ListView1.Items.Item(ZeilenZähler - 1).SubItems(2).Text)
                         MyDataTable(ZeilenNummer).Item(4) = Format(Betrag, "Currency") ' Habenwert eintragen aus Kürzel
 
                     Case "Sammelbuchung"
 
-                        MyDataTable(ZeilenNummer).Item(2) = LänerObserver ' Bezeichnung eintragen aus Kürzel
+                        MyDataTable(ZeilenNummer).Item(2) = Eingabe ' Bezeichnung eintragen aus Kürzel
 
                         Betrag = KetteZuBetrag(OptionenDialog.ListView1.Items.Item(ZeilenZähler - 1).SubItems(2).Text)
                         If Betrag < 0 Then MyDataTable(ZeilenNummer).Item(3) = Format((0 - Betrag), "Currency") ' Sollwert eintragen aus Kürzel
@@ -459,15 +456,15 @@ Partial Public Class Hauptfenster
     ''' </summary>
     Sub NeueKontendateiAnlegen()
 
-        Dim MSGBX As Integer
+        Dim Antwort As Integer
         If Geändert = True Then
-            MSGBX = MsgBox("Die aktuelle Kontendatei von " + Benutzer + " wurde geändert. Möchten Sie diese Änderungen speichern, bevor Sie eine neue Kontendatei anlegen?", MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel)
+            Antwort = MsgBox("Die aktuelle Kontendatei von " + Benutzer + " wurde geändert. Möchten Sie diese Änderungen speichern, bevor Sie eine neue Kontendatei anlegen?", MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel)
         Else
-            MSGBX = MsgBoxResult.No
+            Antwort = MsgBoxResult.No
         End If
 
         Dim WeiterMachen As Boolean
-        Select Case MSGBX
+        Select Case Antwort
             Case MsgBoxResult.Yes
                 DatenblattSpeichern()
                 WeiterMachen = True
@@ -511,15 +508,15 @@ Partial Public Class Hauptfenster
 
     Sub Dateiauswahl()
 
-        Dim MSGBX As Integer
+        Dim Antwort As Integer
         If Geändert = True Then
-            MSGBX = MsgBox("Die aktuelle Kontendatei von " + Benutzer + " wurde geändert. Möchten Sie diese Änderungen speichern, bevor Sie eine neue Kontendatei anlegen?", MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel)
+            Antwort = MsgBox("Die aktuelle Kontendatei von " + Benutzer + " wurde geändert. Möchten Sie diese Änderungen speichern, bevor Sie eine neue Kontendatei anlegen?", MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel)
         Else
-            MSGBX = MsgBoxResult.No
+            Antwort = MsgBoxResult.No
         End If
 
         Dim WeiterMachen As Boolean
-        Select Case MSGBX
+        Select Case Antwort
             Case MsgBoxResult.Yes
                 DatenblattSpeichern()
                 WeiterMachen = True

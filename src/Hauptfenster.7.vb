@@ -107,8 +107,7 @@ Partial Public Class Hauptfenster
                 Datei = UnzulässigeZeichenentfernen(Datei, True)
                 ' Same check as for the copy, with the last four characters compared against
                 ' ".xml".
-                Dim DateiKomplett As String = Strings.Right(Datei, 4)
-                If DateiKomplett <> ".xml" Then
+                If Strings.Right(Datei, 4) <> ".xml" Then
                     Datei &= ".xml"
                 End If
                 ' The new TableName stays on MyDataTable after the export and is also used by
@@ -125,8 +124,8 @@ Partial Public Class Hauptfenster
 
     Private Sub LöschenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LöschenToolStripMenuItem.Click
         ' Each of .kon, .opt and .bak is deleted only if it exists, so a missing file is no error.
-        Dim Dialog As Integer = MsgBox("Möchten Sie das aktuelle Konto von " & Benutzer & " wirklich löschen?", vbQuestion + vbYesNo)
-        If Dialog = vbYes Then
+        Dim Antwort As Integer = MsgBox("Möchten Sie das aktuelle Konto von " & Benutzer & " wirklich löschen?", vbQuestion + vbYesNo)
+        If Antwort = vbYes Then
             Dim Datei As String = My.Application.Info.DirectoryPath & "\Konten\" & Benutzer & "\" & ComboBox1.Text & NumericUpDown1.Value & ".kon"
             If My.Computer.FileSystem.FileExists(Datei) Then
                 My.Computer.FileSystem.DeleteFile(Datei)

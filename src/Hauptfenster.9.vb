@@ -74,7 +74,6 @@ Partial Public Class Hauptfenster
         ' The drive is taken from the first character of the program path, so this assumes the
         ' program runs from a drive-letter path.
         Dim LW As System.IO.DriveInfo = New System.IO.DriveInfo(Mid(My.Application.Info.DirectoryPath, 1, 1))
-        Dim drvs As System.IO.DriveInfo() = System.IO.DriveInfo.GetDrives()
 
         Dauerauftrag = 0
         Gutschrift = 0

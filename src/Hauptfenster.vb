@@ -1,8 +1,3 @@
-Imports System.Drawing.Printing
-Imports System.Windows.Forms.DataGridView
-Imports System.Net.Mail
-Imports System.ComponentModel
-
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Hauptfenster
     Inherits System.Windows.Forms.Form
@@ -16,7 +11,6 @@ Partial Public Class Hauptfenster
     Dim Dr As DataRow
     Dim Stand As Double
     Dim RegZeit As Integer
-    Dim Gespielt As Boolean
     Dim Registriert As Boolean
     Dim KontenDatei As String
     Dim SuchBegriff As String
@@ -52,7 +46,7 @@ Partial Public Class Hauptfenster
     ''' Order matters: settings are read first, then the month and year are set, then the user and
     ''' table are prepared, and only then is the sheet opened.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Hauptfenster_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 #Region "INI- bzw. Progn.-Dtei sichern Pfad = Ini.Pfad"
 
