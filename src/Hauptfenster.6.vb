@@ -8,7 +8,7 @@ Partial Public Class Hauptfenster
         Dim Antwort As Integer
 
         Antwort = MsgBox("Möchten Sie die markierten Zeilen wirklich löschen?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo)
-        ' Any other answer than Yes deletes nothing.
+        ' Any answer other than Yes deletes nothing.
         If Antwort = MsgBoxResult.Yes Then
 
             Dim MaxCount As Integer
